@@ -114,7 +114,7 @@ Partial Public Class UC_OOCConfig
                                         ' Each draw function of the moved line is taken out of the
                                         ' object's collection by its ID, given the new draw order
                                         ' and added again through DrawFuncAdd.
-                                        OOCGridLine_Source.OOCObject.Item(False).Remove(OOCObjectDrawFunc.ID.ToString)
+                                        OOCGridLine_Source.OOCObject.OOCDrawFuncColl(False).Remove(OOCObjectDrawFunc.ID.ToString)
                                         OOCObjectDrawFunc.DrawOrder = OOCGridLine_Source.DrawOrderStr
                                         OOCGridLine_Source.OOCObject.DrawFuncAdd(OOCObjectDrawFunc)
                                     End If

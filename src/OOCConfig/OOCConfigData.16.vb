@@ -21,8 +21,32 @@ Namespace OOCConfig
 
 #Region "public classes"
 
+        ''' <summary>
+        ''' Fills a definition or attribute from its row, as OOCBaseClass.myNew does; a failure is
+        ''' logged and the object stays as far as it was filled.
+        ''' </summary>
+        Private Shared Sub FillFromRow(ByVal DestClass As Object, ByVal ClassName As String, ByVal MetaConfig As ConfigDB, ByVal OOCConfigData As OOCConfigData, ByVal Row As System.Data.DataRow)
+            Try
+                MetaConfig.PropertiesFillValues(DestClass, "OOCConfig", ClassName, Row, OOCConfigData.DBConn_Config)
+            Catch ex As Exception
+                MessageAdd("Error creating " & ClassName, "TORTERIO.OOC.OOCConfigData." & DestClass.GetType.Name & ".New", ex, MsgTypes.OocConfig, False, Nothing)
+            End Try
+        End Sub
+
         Partial Public Class OOCGridLine
-            Inherits TORTERIOTypeDesc
+            Inherits TORTERIO.TORTERIOTools.TORTERIOTypeDescriptor.TORTERIOTypeDesc
+
+            Private pOOCConfigData As OOCConfigData
+            Private pOOCObject As OOCConfigData.OOCObject
+            Private pOOCDefDrawFunc As OOCConfigData.OOCDefDrawFunc
+            ''' <summary>The detail lines that DrawFuncAdd created below this line.</summary>
+            Private pDefDrawFuncColl As New Collection
+            Private pDetailsStatus As Boolean = False
+            Private pDrawOrder As String = ""
+
+            Public Sub New(ByRef OOCConfigData As OOCConfigData)
+                Me.pOOCConfigData = OOCConfigData
+            End Sub
 
             ''' <summary>
             ''' Without a DefDrawFunc this constructor yields a header line for the object; see
@@ -178,7 +202,22 @@ Namespace OOCConfig
         ''' </summary>
         ''' <remarks></remarks>
         Partial Public Class OOCObjectAttribute
-            Inherits ISHtools.TORTERIOTypeDescriptor.TORTERIOTypeDesc
+            Inherits TORTERIO.TORTERIOTools.TORTERIOTypeDescriptor.TORTERIOTypeDesc
+
+            Private pNode As TreeNode
+            Private pRow As System.Data.DataRow
+            Private pMetaConfig As ConfigDB
+            Private pOOCObject As OOCConfigData.OOCObject
+
+            Public Sub New()
+            End Sub
+
+            Public Sub New(ByRef MetaConfig As ConfigDB, ByRef OOCObject As OOCConfigData.OOCObject, ByVal Row As System.Data.DataRow)
+                Me.pMetaConfig = MetaConfig
+                Me.pOOCObject = OOCObject
+                Me.pRow = Row
+                FillFromRow(Me, "OOCObject_Attribute", MetaConfig, OOCObject.OOCConfigData, Row)
+            End Sub
 
 
             ''' <summary>
@@ -265,7 +304,19 @@ Namespace OOCConfig
         ''' </summary>
         ''' <remarks></remarks>
         Partial Public Class OOCDefThemeType
-            Inherits ISHtools.TORTERIOTypeDescriptor.TORTERIOTypeDesc
+            Inherits TORTERIO.TORTERIOTools.TORTERIOTypeDescriptor.TORTERIOTypeDesc
+
+            Private pNode As TreeNode
+            Private pRow As System.Data.DataRow
+            Private pMetaConfig As ConfigDB
+            Private pOOCConfigData As OOCConfigData
+
+            Public Sub New(ByRef MetaConfig As ConfigDB, ByRef OOCConfigData As OOCConfigData, ByVal Row As System.Data.DataRow)
+                Me.pMetaConfig = MetaConfig
+                Me.pOOCConfigData = OOCConfigData
+                Me.pRow = Row
+                FillFromRow(Me, "OOCDef_ThemeType", MetaConfig, OOCConfigData, Row)
+            End Sub
 
             ''' <summary>
             ''' Released in the same order and with the same error handling as the other config
@@ -326,7 +377,19 @@ Namespace OOCConfig
         ''' </summary>
         ''' <remarks></remarks>
         Partial Public Class OOCDefDrawFunc
-            Inherits ISHtools.TORTERIOTypeDescriptor.TORTERIOTypeDesc
+            Inherits TORTERIO.TORTERIOTools.TORTERIOTypeDescriptor.TORTERIOTypeDesc
+
+            Private pNode As TreeNode
+            Private pRow As System.Data.DataRow
+            Private pMetaConfig As ConfigDB
+            Private pOOCConfigData As OOCConfigData
+
+            Public Sub New(ByRef MetaConfig As ConfigDB, ByRef OOCConfigData As OOCConfigData, ByVal Row As System.Data.DataRow)
+                Me.pMetaConfig = MetaConfig
+                Me.pOOCConfigData = OOCConfigData
+                Me.pRow = Row
+                FillFromRow(Me, "OOCDef_DrawFunction", MetaConfig, OOCConfigData, Row)
+            End Sub
 
             Public Sub myFinalize()
                 On Error Resume Next
@@ -380,7 +443,19 @@ Namespace OOCConfig
         ''' </summary>
         ''' <remarks></remarks>
         Partial Public Class OOCDefDrawProp
-            Inherits ISHtools.TORTERIOTypeDescriptor.TORTERIOTypeDesc
+            Inherits TORTERIO.TORTERIOTools.TORTERIOTypeDescriptor.TORTERIOTypeDesc
+
+            Private pNode As TreeNode
+            Private pRow As System.Data.DataRow
+            Private pMetaConfig As ConfigDB
+            Private pOOCConfigData As OOCConfigData
+
+            Public Sub New(ByRef MetaConfig As ConfigDB, ByRef OOCConfigData As OOCConfigData, ByVal Row As System.Data.DataRow)
+                Me.pMetaConfig = MetaConfig
+                Me.pOOCConfigData = OOCConfigData
+                Me.pRow = Row
+                FillFromRow(Me, "OOCDef_DrawProperty", MetaConfig, OOCConfigData, Row)
+            End Sub
 
             Public Sub myFinalize()
                 On Error Resume Next
@@ -435,7 +510,19 @@ Namespace OOCConfig
         ''' </summary>
         ''' <remarks></remarks>
         Partial Public Class OOCDispScale
-            Inherits ISHtools.TORTERIOTypeDescriptor.TORTERIOTypeDesc
+            Inherits TORTERIO.TORTERIOTools.TORTERIOTypeDescriptor.TORTERIOTypeDesc
+
+            Private pNode As TreeNode
+            Private pRow As System.Data.DataRow
+            Private pMetaConfig As ConfigDB
+            Private pOOCConfigData As OOCConfigData
+
+            Public Sub New(ByRef MetaConfig As ConfigDB, ByRef OOCConfigData As OOCConfigData, ByVal Row As System.Data.DataRow)
+                Me.pMetaConfig = MetaConfig
+                Me.pOOCConfigData = OOCConfigData
+                Me.pRow = Row
+                FillFromRow(Me, "OOCDisplayScale", MetaConfig, OOCConfigData, Row)
+            End Sub
 
             Public Sub myFinalize()
                 On Error Resume Next

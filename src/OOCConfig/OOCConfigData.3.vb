@@ -505,6 +505,7 @@ Namespace OOCConfig
             Private pIs3D As Boolean = False
             Private pDispReprVID As Integer = -1
             Private pDefDrawFuncVID As Integer = -1
+            Private pDefDrawFunc As OOCDefDrawFunc
             Private pIsActive As Boolean = True
 
             <System.ComponentModel.DisplayName("DrawOrder")>

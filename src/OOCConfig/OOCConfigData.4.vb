@@ -233,6 +233,7 @@ Partial Public Class OOCConfigData
         ''' -1 stands for no scale assigned until DispScaleVID is set.
         ''' </summary>
         Private pDispScaleVID As Integer = -1
+        Private pOOCDispScale As OOCDispScale
         Private pInclude3D As Boolean = True
         Private pIsActive As Boolean = True
         Private pIsForExchange As Boolean = False
@@ -380,8 +381,8 @@ Partial Public Class OOCConfigData
                     End If
                     If Me.pOOCConfigData.pOOCObjectColl IsNot Nothing Then
                         For Each oOCObj As OOCObject In Me.pOOCConfigData.pOOCObjectColl
-                            If oOCObj.OOCObjDrawFuncs(False) IsNot Nothing Then
-                                For Each oOCObjDrawFunc As OOCObjectDrawFunc In oOCObj.OOCObjDrawFuncs(False)
+                            If oOCObj.OOCDrawFuncColl(False) IsNot Nothing Then
+                                For Each oOCObjDrawFunc As OOCObjectDrawFunc In oOCObj.OOCDrawFuncColl(False)
                                     If oOCObjDrawFunc.OOCDispRep IsNot Nothing Then
                                         If oOCObjDrawFunc.OOCDispRep.Equals(Me) Then
                                             ' The key is the object ID as text, so later lookups

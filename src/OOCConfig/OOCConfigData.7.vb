@@ -16,68 +16,8 @@ Partial Public Class OOCConfigData
 #Region "GebDatGrafikEnvironmentObjDrawPropA"
     Partial Public Class OOCObjectDrawFuncPropA
 #Region "Objektdarstellung allgemein"
-        ''' <summary>
-        ''' DefaultValue attributes on the properties below only tell the property editor and
-        ''' serializer which value counts as the default. They do not initialise these fields. Until
-        ''' a setter runs, strings are Nothing, numbers are 0 and flags are False. For example,
-        ''' BlockScale reads 0.0 and EntVisible reads False, although their declared defaults are
-        ''' 1.0 and True.
-        ''' </summary>
-        Private pAttFill As String
-        Private pBlockName As String
-        Private pBlockScale As Double
-        Private pBlockScaleAddFormula As String
-        Private pBlockScaleAddAttScaleType As Short
-        Private pEntColor As Short
-        Private pEntLineType As String
-        Private pEntLineTypeScale As Double
-        Private pEntLineWeight As Double
-        Private pEntTrueColor As Integer
-        Private pEntVisible As Boolean
-        Private pEntExplode As Boolean
-        Private pExternalApp_ObjectTypeID As Short
-        Private pFollowLineCountB As Double
-        Private pFollowLineDistA As Double
-        Private pFollowLineDistB As Double
-        Private pFollowLineDistType As Integer
-        Private pFollowLineDistType2MIN As Double
-        Private pFollowLineSymbAlignment As Short
-        Private pFollowLineRotAddPerItem As Double
-        Private pFollowLineDistStartEnd As Double
-        Private pHatchPatternAngle As Double
-        Private pHatchPatternName As String
-        Private pHatchPatternScale As Double
-        Private pLayerColor As Short
-        Private pLayerTrueColor As Integer
-        Private pLayerLineType As String
-        Private pLayerLineWeight As Double
-        Private pLayerName As String
-        Private pLayerPlotable As Boolean
-        Private pOffsetDist As Double
-        Private pOffsetDistIsAbsolute As Boolean
-        Private pOffsetDistAttribute As String
-        Private pPolyLineGen As Boolean
-        Private pRotation As Double
-        Private pTextHeight As Double
-        Private pTextValue As String
-        Private pTextHorizontalAlignment As String
-        Private pTextVerticalAlignment As String
-        Private pTextStyle As String
-        Private pWidth As Double
-
-        Private pAnnoLineDraw As Boolean
-        Private pAnnoBlockNameA As String
-        Private pAnnoBlockNameB As String
-        Private pAnnoLineMinDist As Double
-        Private pAnnoBlockScaleA As Double
-        Private pAnnoBlockScaleB As Double
-        Private pAnnoLineWeight As Double
-        Private pAnnoLineToBorder As Boolean
-        Private pAnnoLineToBorderThemeID As Integer
-
         '++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
         'Verknüpfung zu Eltern-Klasse
-        Private pOOCObjectDrawFunc As OOCObjectDrawFunc
         ''' <summary>
         ''' Browsable(False) keeps this back link to the owning OOCObjectDrawFunc out of the
         ''' property list. There is no setter, so it can only be assigned inside the class.

@@ -550,6 +550,7 @@ Namespace OOCConfig
             Private pDefThemeTypeVID As Integer = -1
             Private pDefaultObjectVID As Integer = -1
             Private pSendGeomDrawToThemeID As Integer = -1
+            Private pOOCDefThemeType As OOCConfigData.OOCDefThemeType
 
 
             ' tee Theme not in grod, Tempästhemes à la SWE nicht im Grid
