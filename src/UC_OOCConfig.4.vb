@@ -127,7 +127,7 @@ Partial Public Class UC_OOCConfig
         Dim tmpOOCGridLine As OOCConfig.OOCConfigData.OOCGridLine = CType(tmpRow.DataBoundItem, OOCConfig.OOCConfigData.OOCGridLine)
 
         If tmpOOCGridLine.IsHeader Then
-            tmpRow.Visible = True
+            If Not tmpRow.Visible Then tmpRow.Visible = True
             For Each tmpCell As DataGridViewCell In tmpRow.Cells
                 If tmpCell.Style.Equals(pGridStyle1) = False Then
                     tmpCell.Style = pGridStyle1

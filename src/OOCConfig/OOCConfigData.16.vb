@@ -41,7 +41,7 @@ Namespace OOCConfig
             Private pOOCDefDrawFunc As OOCConfigData.OOCDefDrawFunc
             ''' <summary>The detail lines that DrawFuncAdd created below this line.</summary>
             Private pDefDrawFuncColl As New Collection
-            Private pDetailsStatus As Boolean = False
+            Private pDetailsStatus As Boolean = True
             Private pDrawOrder As String = ""
 
             Public Sub New(ByRef OOCConfigData As OOCConfigData)

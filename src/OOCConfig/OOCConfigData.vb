@@ -39,6 +39,71 @@ Partial Public Class OOCConfigData
     Private pOOCDefDrawPropColl As Collection
 
     '*********************************************************
+    ' create and load
+    '*********************************************************
+
+    ''' <summary>
+    ''' For host programs: keeps the meta layer and both connections and loads the configuration.
+    ''' </summary>
+    Public Sub New(ByRef Meta As TORTERIO.TORTERIOTools.TORTERIOMeta.ConfigDB, ByRef DBConn_Config As TORTERIO.TORTERIOTools.ISHDBObject, ByRef DBConn_Meta As TORTERIO.TORTERIOTools.ISHDBObject)
+        pMeta = Meta
+        pDBConn_Config = DBConn_Config
+        pDBConn_Meta = DBConn_Meta
+        OOCLoadConfig()
+    End Sub
+
+    ''' <summary>
+    ''' Reads the config tables into pOOCDS, relates them and builds the collections in the order
+    ''' their setters need them. Objects come parents first, as OOCObjectsToTree requires.
+    ''' </summary>
+    Private Sub OOCLoadConfig()
+        Try
+            pOOCDS = New DataSet
+            If pDBConn_Config.State <> ConnectionState.Open Then pDBConn_Config.Open()
+            For Each vTable As String() In New String()() {
+                New String() {"OOCDef_ThemeTypes", "SELECT * FROM T_OOCDef_ThemeTypes ORDER BY OOCThemeType_ID"},
+                New String() {"OOCDef_DrawFunctions", "SELECT * FROM T_OOCDef_DrawFunctions ORDER BY OOCDef_DrawFunc_ID"},
+                New String() {"OOCDef_DrawProperties", "SELECT * FROM T_OOCDef_DrawProperties ORDER BY OOCDef_DrawProp_ID"},
+                New String() {"OOCDisplayScales", "SELECT * FROM T_OOCDisplayScales ORDER BY OOCDispScale_ID"},
+                New String() {"OOCDisplayRepresentations", "SELECT * FROM T_OOCDispReps ORDER BY OOCDispRepr_Sort, OOCDispRepr_ID"},
+                New String() {"OOCThemes", "SELECT * FROM T_OOCThemes ORDER BY OOCTheme_Sort, OOCTheme_ID"},
+                New String() {"OOCObjects", "WITH RECURSIVE L(ID, Path) AS (SELECT OOCObject_ID, OOCObject_Sort FROM T_OOCObjects WHERE OOCObject_ParentID NOT IN (SELECT OOCObject_ID FROM T_OOCObjects) " &
+                                            "UNION ALL SELECT O.OOCObject_ID, L.Path || '/' || O.OOCObject_Sort FROM T_OOCObjects O INNER JOIN L ON O.OOCObject_ParentID = L.ID) " &
+                                            "SELECT O.* FROM T_OOCObjects O INNER JOIN L ON O.OOCObject_ID = L.ID ORDER BY L.Path, O.OOCObject_ID"},
+                New String() {"OOCObject_Attributes", "SELECT * FROM T_OOCObjects_Attributes ORDER BY OOCOA_Sort, OOCOA_ID"},
+                New String() {"OOCObject_DrawFunctions", "SELECT * FROM T_OOCObjects_DrawFunctions ORDER BY OOCObject_ID, OOCODF_DrawOrder, OOCODF_ID"},
+                New String() {"OOCObject_DrawFunctionProperties", "SELECT P.*, D.OOCDef_DrawProp_Name FROM T_OOCObjects_DrawFunctionsProperties P " &
+                                                                   "INNER JOIN T_OOCDef_DrawProperties D ON P.OOCDef_DrawProp_ID = D.OOCDef_DrawProp_ID ORDER BY P.OOCODFP_ID"}}
+                Dim vCmd As New ISHDBObject.TORTERIODbCommand(vTable(1), pDBConn_Config)
+                Dim vDataTable As New DataTable(vTable(0))
+                vDataTable.Load(vCmd.ExecuteReader())
+                vCmd.Dispose()
+                pOOCDS.Tables.Add(vDataTable)
+            Next
+            ' Attribute rows with OOCObject_ID 0 are global and have no parent, hence no constraints.
+            With pOOCDS
+                .Relations.Add("OOCObjectsToDrawFunctions", .Tables("OOCObjects").Columns("OOCObject_ID"), .Tables("OOCObject_DrawFunctions").Columns("OOCObject_ID"), False)
+                .Relations.Add("OOCObjectsToAttributes", .Tables("OOCObjects").Columns("OOCObject_ID"), .Tables("OOCObject_Attributes").Columns("OOCObject_ID"), False)
+                .Relations.Add("OOCDrawFunctionsToDrawProperties", .Tables("OOCObject_DrawFunctions").Columns("OOCODF_ID"), .Tables("OOCObject_DrawFunctionProperties").Columns("OOCODF_ID"), False)
+            End With
+        Catch ex As Exception
+            MessageAdd("Error loading the OOC configuration", "TORTERIO.OOC.OOCConfigData.OOCLoadConfig", ex, MsgTypes.OocConfig, False, Nothing)
+        Finally
+            If pDBConn_Config.State <> ConnectionState.Closed Then pDBConn_Config.Close()
+        End Try
+
+        OOCInitStructure_OOCDef_ThemeTypes()
+        OOCInitStructure_OOCDef_DrawFunctions()
+        OOCInitStructure_OOCDef_DrawProperties()
+        OOCInitStructure_OOCDispScale()
+        OOCInitStructure_OOCDispRep()
+        OOCInitStructure_OOCThemes()
+        OOCInitStructure_OOCAttributesGlobal()
+        OOCInitStructure_OOCObjectAttributeIDs()
+        OOCInitStructure_OOCObjects()
+    End Sub
+
+    '*********************************************************
     ' create collections
     '*********************************************************
 
