@@ -48,7 +48,7 @@ Friend Module Sample
 
     ''' <summary>A UC_OOCConfig docked in a shown form, with ConfigData set.</summary>
     Function Show(ByVal ConfigData As OOCConfigData) As UC_OOCConfig
-        Dim vForm As New Form With {.Width = 1200, .Height = 800}
+        Dim vForm As New Form With {.Width = 1600, .Height = 1000}
         Dim vControl As New UC_OOCConfig With {.Dock = DockStyle.Fill}
         vForm.Controls.Add(vControl)
         vForm.Show()
@@ -65,5 +65,38 @@ Friend Module Sample
     Sub Raise(ByVal Control As UC_OOCConfig, ByVal Handler As String, ByVal Sender As Object, ByVal Args As EventArgs)
         GetType(UC_OOCConfig).GetMethod(Handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Control, New Object() {Sender, Args})
     End Sub
+
+    ''' <summary>Calls a DragDrop handler as a drop of Payload at the centre of Target (of a cell in a grid) does.</summary>
+    Sub Drop(ByVal Control As UC_OOCConfig, ByVal Handler As String, ByVal Target As Control, ByVal Payload As String, Optional ByVal Row As Integer = 0, Optional ByVal Col As Integer = 0)
+        Dim vPoint As New Point(Target.Width \ 2, Target.Height \ 2)
+        If TypeOf Target Is DataGridView Then
+            Dim vRect As Rectangle = CType(Target, DataGridView).GetCellDisplayRectangle(Col, Row, False)
+            vPoint = New Point(vRect.X + vRect.Width \ 2, vRect.Y + vRect.Height \ 2)
+        End If
+        vPoint = Target.PointToScreen(vPoint)
+        Raise(Control, Handler, Target, New DragEventArgs(New DataObject(Payload), 0, vPoint.X, vPoint.Y, DragDropEffects.All, DragDropEffects.Copy))
+    End Sub
+
+    ''' <summary>Runs Action, closing each modal message box it opens; gives their texts.</summary>
+    Function CloseMessageBoxes(ByVal Action As Action) As List(Of String)
+        Dim vTexts As New List(Of String)
+        Dim vTimer As New Timer With {.Interval = 100}
+        AddHandler vTimer.Tick, Sub()
+                                    For Each vForm As Form In Application.OpenForms.Cast(Of Form).ToList
+                                        Dim vField As FieldInfo = vForm.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                        If vField IsNot Nothing Then
+                                            vTexts.Add(CStr(vField.GetValue(vForm)))
+                                            vForm.Close()
+                                        End If
+                                    Next
+                                End Sub
+        vTimer.Start()
+        Try
+            Action()
+        Finally
+            vTimer.Stop()
+        End Try
+        Return vTexts
+    End Function
 
 End Module
