@@ -576,9 +576,9 @@ Namespace OOCConfig
                     Me.pNode = Nothing
                 End If
 
-                ' The node is labelled with the "Scale" field. A missing or null value is logged
+                ' The node is labelled with the "DispScale" field. A missing or null value is logged
                 ' and leaves pNode Nothing.
-                Me.pNode = New TreeNode(Me("Scale").ToString)
+                Me.pNode = New TreeNode(Me("DispScale").ToString)
                 If Err.Number <> 0 Then
                     Me.pNode = Nothing
                     Call MessageAdd("Failed to add node", "TORTERIO.OOC.OOCConfigData.OOCTheme.CreateNode", Err, MsgTypes.ErrorMsg, False, Nothing)

@@ -900,8 +900,8 @@ Namespace OOCConfig
                     End If
                 Next
 
-                pOOCConfigData = OOCDrawFunc.OOCConfigData
-                pOOCObjectDrawFunc = OOCDrawFunc
+                Clone.pOOCConfigData = OOCDrawFunc.OOCConfigData
+                Clone.pOOCObjectDrawFunc = OOCDrawFunc
 
 
             End Function

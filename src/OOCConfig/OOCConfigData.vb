@@ -457,6 +457,7 @@ Partial Public Class OOCConfigData
             ' Returns Nothing when no table of that name can be returned, so callers must check
             ' the result.
             DataTable = pOOCDS.Tables(TableName)
+            If DataTable Is Nothing Then Throw New ArgumentException("no table '" & TableName & "'")
         Catch ex As Exception
             MessageAdd("Abgefragte Tabelle '" & TableName & "' existiert nicht",
                        "TORTERIO.OOC.OOCConfig.OOCConfigData.getOOCConfigTable",
@@ -572,9 +573,9 @@ Partial Public Class OOCConfigData
                     ' "Demo.MDB" gives "Demo". Any source not containing .MDB takes the SQLite
                     ' branch, and other endings stay in the name. The result is an empty string
                     ' when there is no config connection.
-                    vFileName = Replace(TORTERIOString.TORTERIO_StringPart(DBConn_Config.DataSource, -1, "\"), ".mdb", "", 1, -1, CompareMethod.Text)
+                    vFileName = Replace(TORTERIOString.TORTERIO_StringPart(DBConn_Config.DataSource, -1, IO.Path.DirectorySeparatorChar), ".mdb", "", 1, -1, CompareMethod.Text)
                 Else
-                    vFileName = Replace(TORTERIOString.TORTERIO_StringPart(DBConn_Config.DataSource, -1, "\"), ".SQLite", "", 1, -1, CompareMethod.Text)
+                    vFileName = Replace(TORTERIOString.TORTERIO_StringPart(DBConn_Config.DataSource, -1, IO.Path.DirectorySeparatorChar), ".SQLite", "", 1, -1, CompareMethod.Text)
                 End If
             End If
             Return vFileName
