@@ -451,7 +451,7 @@ Partial Public Class UC_OOCConfig
 
 #Region "Events"
 
-    Private Sub TAB_Main_TabIndexChanged(sender As Object, e As EventArgs) Handles TAB_Main.TabIndexChanged
+    Private Sub TAB_Main_TabIndexChanged(sender As Object, e As EventArgs) Handles TAB_Main.SelectedIndexChanged
         PG_OOCDetail.SelectedObject = Nothing
     End Sub
 

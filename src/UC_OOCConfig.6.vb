@@ -422,7 +422,7 @@ Partial Public Class UC_OOCConfig
                             End If
                         Next
                     Else
-                        MsgBox("Kein OoCTheme-Name angegeben!")
+                        MsgBox("Kein OoCObject-Name angegeben!")
                         ok = False
                     End If
                 End If

@@ -588,6 +588,7 @@ Namespace OOCConfig
                     Nodes.Add(Me.pNode)
                 End If
                 On Error GoTo 0
+                Return Me.pNode
             End Function
         End Class
 

@@ -388,8 +388,16 @@ Partial Public Class OOCConfigData
             Dim iAnz As Integer
             iAnz = tmpCmd.ExecuteNonQuery
             If iAnz > 0 Then
-                'Daten im BackofCode
-                Dim tmpObj As OOCObjectAttribute = OOCObj.OOCAttributeColl(False)("TORTERIOKey_" & newObj.Name)
+                'Daten im BackofCode: das Attribut über seine ID finden und unter dem neuen Namen an seiner Stelle ablegen
+                Dim tmpColl As Collection = OOCObj.OOCAttributeColl(False)
+                Dim tmpIndex As Integer = 1
+                Do Until CType(tmpColl(tmpIndex), OOCObjectAttribute)("ID").ToString = newObj.ID.ToString
+                    tmpIndex += 1
+                Loop
+                Dim tmpObj As OOCObjectAttribute = tmpColl(tmpIndex)
+                tmpColl.Remove(tmpIndex)
+                If tmpIndex > tmpColl.Count Then tmpColl.Add(tmpObj, "TORTERIOKey_" & newObj.Name) Else tmpColl.Add(tmpObj, "TORTERIOKey_" & newObj.Name, tmpIndex)
+                tmpObj("Name") = newObj.Name
                 tmpObj("Description") = newObj.Description
                 tmpObj("ValType") = newObj.ValueType
                 tmpObj("ValDefault") = newObj.ValueDefault
@@ -403,7 +411,7 @@ Partial Public Class OOCConfigData
             End If
         Catch ex As Exception
             'Fehler
-            Call MessageAdd("Fehler beim Aktualisieren der DispRep in der Datenbank, Sicherung abgebrochen", "TORTERIO.OOC.OOCConfig.OOCConfigData.saveObjectAttributeToDB_OverwriteExistingID", ex)
+            Call MessageAdd("Fehler beim Aktualisieren des OoC-Attributs in der Datenbank, Sicherung abgebrochen", "TORTERIO.OOC.OOCConfig.OOCConfigData.saveObjectAttributeToDB_OverwriteExistingID", ex)
             tmpReturnValue = False
         Finally
             'DB-Verbindung schließen

@@ -278,10 +278,11 @@ Namespace OOCConfig
                     End If
                 Next
                 ' This is reached when the collection is empty or its first entry already has a
-                ' greater order. Add without Before or After appends at the end.
+                ' greater order. Before needs an entry to stand before, so an empty collection
+                ' takes a plain Add.
                 If myTargetObject Is Nothing Then
-                    'no higher value found -> add at mostTop
-                    pDrawFuncColl.Add(DrawFunc, DrawFunc.ID.ToString)
+                    'no lower value found -> add at mostTop
+                    If pDrawFuncColl.Count = 0 Then pDrawFuncColl.Add(DrawFunc, DrawFunc.ID.ToString) Else pDrawFuncColl.Add(DrawFunc, DrawFunc.ID.ToString, 1)
                 Else
                     ' Inserting after the found entry keeps equal orders in arrival order. The ID
                     ' string is the key, and this method has no handler, so adding a draw function
@@ -388,8 +389,8 @@ Namespace OOCConfig
                 Return myClone
             End Function
             Public Function Clone2() As OOCObject
-                ' Copies only the identity fields, the theme ID and IsActive. Draw functions,
-                ' attributes, subobjects and the HoldsSubObjects flags are not copied.
+                ' Copies only the identity fields, the theme ID, IsActive and the HoldsSubObjects
+                ' flags. Draw functions, attributes and subobjects are not copied.
                 Dim myClone As New OOCObject(pOOCConfigData)
                 myClone.ID = ID
                 myClone.ParentID = ParentID
@@ -399,6 +400,8 @@ Namespace OOCConfig
                 ' Assigns the field, not ThemeVID, so no theme lookup happens here.
                 myClone.pThemeVID = pThemeVID
                 myClone.IsActive = IsActive
+                myClone.HoldsSubObjectsSameTheme = HoldsSubObjectsSameTheme
+                myClone.HoldsSubObjectsOtherThemes = HoldsSubObjectsOtherThemes
                 Return myClone
             End Function
             Friend Shared Function addTempOOCObjects(ByRef MetaConfig As TORTERIOTools.TORTERIOMeta.ConfigDB, ByRef OOCConfigData As OOCConfigData, ByVal ObjectColl As Collection) As Boolean

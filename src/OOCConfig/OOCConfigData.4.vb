@@ -461,6 +461,7 @@ Partial Public Class OOCConfigData
                 Nodes.Add(pNode)
             End If
             On Error GoTo 0
+            Return pNode
         End Function
 
         ''' <summary>

@@ -296,6 +296,8 @@ Partial Public Class OOCConfigData
                     pSymbVertexStart_SegMinAngle = Val(ValStr.Replace(",", "."))
                 Case "SymbVertexStart_AddFilter"
                     pSymbVertexStart_AddFilter = ValStr
+                Case "SymbVertexStart_SymbAlignment"
+                    pSymbVertexStart_SymbAlignment = Val(ValStr.Replace(",", "."))
 
 
                 Case "SymbVertexEnd_BlockName"
@@ -314,6 +316,8 @@ Partial Public Class OOCConfigData
                     pSymbVertexEnd_SegMinAngle = Val(ValStr.Replace(",", "."))
                 Case "SymbVertexEnd_AddFilter"
                     pSymbVertexEnd_AddFilter = ValStr
+                Case "SymbVertexEnd_SymbAlignment"
+                    pSymbVertexEnd_SymbAlignment = Val(ValStr.Replace(",", "."))
 
 
                 Case "BlockDistStr"

@@ -109,7 +109,9 @@ Partial Public Class OOCConfigData
                 Case "PLineWidth1" : cRet = pPLineWidth1.ToString
                 Case "PLineWidth2" : cRet = pPLineWidth2.ToString
                 Case "PLineDraw1" : cRet = IIf(pPLineDraw1, "TRUE", "FALSE")
-                Case "PLineDraw2" : cRet = IIf(pPLineDraw1, "TRUE", "FALSE")
+                Case "PLineDraw2" : cRet = IIf(pPLineDraw2, "TRUE", "FALSE")
+                Case "SegHatchVisible1" : cRet = IIf(pSegHatchVisible1, "TRUE", "FALSE")
+                Case "SegHatchVisible2" : cRet = IIf(pSegHatchVisible2, "TRUE", "FALSE")
 
                 ' Keys spell the prefix as ThreeD while the fields start with p3D; callers must
                 ' pass the ThreeD spelling.
@@ -123,7 +125,7 @@ Partial Public Class OOCConfigData
                 ' The key differs from the field name; only the key string is what callers pass.
                 Case "DissolveOOCObjIDs" : cRet = pDissolveObjIDs
                 Case "DissolveName" : cRet = pDissolveName
-                Case "DissolveIncludeAttNames" : cRet = pDissolveExludeAttNames
+                Case "DissolveIncludeAttNames" : cRet = pDissolveIncludeAttNames
                 Case "DissolveExludeAttNames" : cRet = pDissolveExludeAttNames
                 Case "OOCObjIDsNeighboursNoDispRep" : cRet = pOOCObjIDsNeighboursNoDispRep
 
@@ -153,6 +155,7 @@ Partial Public Class OOCConfigData
                 Case "SymbVertexStart_SegMinSize" : cRet = pSymbVertexStart_SegMinSize.ToString
                 Case "SymbVertexStart_SegMinAngle" : cRet = pSymbVertexStart_SegMinAngle.ToString
                 Case "SymbVertexStart_AddFilter" : cRet = pSymbVertexStart_AddFilter
+                Case "SymbVertexStart_SymbAlignment" : cRet = pSymbVertexStart_SymbAlignment.ToString
 
                 Case "SymbVertexEnd_BlockName" : cRet = pSymbVertexEnd_BlockName
                 Case "SymbVertexEnd_DistFromEnd" : cRet = pSymbVertexEnd_DistFromEnd.ToString
@@ -162,6 +165,7 @@ Partial Public Class OOCConfigData
                 Case "SymbVertexEnd_SegMinSize" : cRet = pSymbVertexEnd_SegMinSize.ToString
                 Case "SymbVertexEnd_SegMinAngle" : cRet = pSymbVertexEnd_SegMinAngle.ToString
                 Case "SymbVertexEnd_AddFilter" : cRet = pSymbVertexEnd_AddFilter
+                Case "SymbVertexEnd_SymbAlignment" : cRet = pSymbVertexEnd_SymbAlignment.ToString
 
                 Case "BlockDistStr" : cRet = pBlockDistStr
                 Case "BlockDistVariaStr" : cRet = pBlockDistVariaStr

@@ -153,6 +153,27 @@ Public Class GridTests
     End Sub
 
     <Fact>
+    Public Sub SymbolAlignmentsSurviveSaveAllAndAReload()
+        Dim vFiles() As String = Sample.MakeDatabases()
+        Sample.Execute(vFiles(0), "INSERT INTO T_OOCDef_DrawProperties VALUES (13, 'SymbVertexStart_SymbAlignment', 'SA'), (14, 'SymbVertexEnd_SymbAlignment', 'EA')")
+        Dim vControl As UC_OOCConfig = Sample.Show(Sample.Load(vFiles))
+        Dim vGrid As DataGridView = Sample.Find(Of DataGridView)(vControl, "DGV_OOCObjects")
+        Sample.Drop(vControl, "DGV_OOCObjects_DragDrop", vGrid, "DefDrawFuncID:33", 2, 1)
+        Sample.Drop(vControl, "DGV_OOCObjects_DragDrop", vGrid, "DrawFuncID:-1", 3, 2)
+        Sample.Raise(vControl, "DGV_OOCObjects_CellClick", vGrid, New DataGridViewCellEventArgs(2, 3))
+        Dim vProps = Assert.IsType(Of OOCConfigData.OOCObjectDrawFuncProps_SymbAtLineVertex)(Sample.Find(Of PropertyGrid)(vControl, "PG_OOCDetail").SelectedObject)
+        vProps.SymbVertexStart_SymbAlignment = 1
+        vProps.SymbVertexEnd_SymbAlignment = 2
+        Assert.True(vControl.SaveAll())
+        vControl.FindForm.Close()
+
+        Dim vHouse As OOCConfigData.OOCObject = Sample.Load(vFiles).OOCObjectColl("11")
+        Dim vSaved = vHouse.OOCDrawFuncColl.Cast(Of OOCConfigData.OOCObjectDrawFunc).Single(Function(f) f.DefDrawFuncVID = 33)
+        Assert.Equal("1", vSaved.OOCDrawFuncPropsA.getPropValStr("SymbVertexStart_SymbAlignment"))
+        Assert.Equal("2", vSaved.OOCDrawFuncPropsA.getPropValStr("SymbVertexEnd_SymbAlignment"))
+    End Sub
+
+    <Fact>
     Public Sub AFailedBackupLeavesTheDatabaseUnchanged()
         Dim vOriginal() As Byte = IO.File.ReadAllBytes(pFiles(0))
         IO.Directory.CreateDirectory(pFiles(0) & ".bak")

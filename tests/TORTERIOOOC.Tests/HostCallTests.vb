@@ -86,10 +86,12 @@ Public Class HostCallTests
         Assert.Equal({1, 2}, vOverview.OOCThemesColl.Cast(Of OOCConfigData.OOCTheme).Select(Function(t) t.ID))
 
         Dim vTree As New TreeView
-        vOverview.CreateNode(vTree.Nodes)
-        vOverview.OOCDispScale.CreateNode(vTree.Nodes)
-        Assert.Equal("Uebersicht (5000)", vTree.Nodes(0).Text)
-        Assert.Equal("5000", vTree.Nodes(1).Text)
+        Dim vNode As TreeNode = vOverview.CreateNode(vTree.Nodes)
+        Dim vScaleNode As TreeNode = vOverview.OOCDispScale.CreateNode(vTree.Nodes)
+        Assert.Same(vTree.Nodes(0), vNode)
+        Assert.Same(vTree.Nodes(1), vScaleNode)
+        Assert.Equal("Uebersicht (5000)", vNode.Text)
+        Assert.Equal("5000", vScaleNode.Text)
     End Sub
 
     <Fact>
@@ -145,6 +147,15 @@ Public Class HostCallTests
         Assert.Same(vSourceProps, vOutline.OOCDrawFuncPropsA)
         Assert.Same(vOutline, vSourceProps.OOCObjectDrawFunc)
         Assert.Equal((0.5).ToString, vSourceProps.getPropValStr("Width"))
+    End Sub
+
+    <Fact>
+    Public Sub DrawFuncAddKeepsTheDrawOrder()
+        Dim vNew As OOCConfigData.OOCObjectDrawFunc = DrawFunc(11, 1).Clone(Obj(11), "PLine")
+        vNew.DrawOrder = "A"
+        Obj(11).DrawFuncAdd(vNew)
+        Assert.Equal({"A", "B", "B", "C", "C"}, Obj(11).OOCDrawFuncColl.Cast(Of OOCConfigData.OOCObjectDrawFunc).Select(Function(f) f.DrawOrder))
+        Assert.Same(vNew, Obj(11).OOCDrawFuncColl()(1))
     End Sub
 
     <Fact>

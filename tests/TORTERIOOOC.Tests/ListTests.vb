@@ -60,6 +60,13 @@ Public Class ListTests
     End Sub
 
     <Fact>
+    Public Sub SwitchingTabsClearsTheDetail()
+        Assert.NotNull(SelectRow(3, "DGV_OOCObjectsList", 0))
+        Sample.Find(Of TabControl)(pControl, "TAB_Main").SelectedIndex = 4
+        Assert.Null(pDetail.SelectedObject)
+    End Sub
+
+    <Fact>
     Public Sub SelectingAnAttributeShowsItForDisplay()
         SelectNode(4, 11)
         Dim vAttribute = Assert.IsType(Of OOCConfigData.OOCObjectAttributeForDisplay)(SelectRow(4, "DGV_OOCAttributesList", 1))
@@ -156,6 +163,30 @@ Public Class ListTests
     End Sub
 
     <Fact>
+    Public Sub ObjectOverwriteKeepsItsSubObjectFlags()
+        Dim vObject As OOCConfigData.OOCObject = SelectRow(3, "DGV_OOCObjectsList", 0)
+        Assert.True(vObject.HoldsSubObjectsSameTheme)
+        vObject.Description = "Bauwerke aller Art"
+        Click("CMD_OOCObjectsList_SaveOverWrite")
+        Assert.Equal(True, Stored("SELECT OOCObject_HoldsSubObjectsSameTheme FROM T_OOCObjects WHERE OOCObject_ID = 1"))
+        Assert.True(CType(pConfig.OOCObjectColl("1"), OOCConfigData.OOCObject).HoldsSubObjectsSameTheme)
+    End Sub
+
+    <Fact>
+    Public Sub AttributeOverwriteRenamesTheLoadedAttribute()
+        SelectNode(4, 11)
+        Dim vAttribute As OOCConfigData.OOCObjectAttributeForDisplay = SelectRow(4, "DGV_OOCAttributesList", 0)
+        vAttribute.Name = "Stockwerke"
+        Dim vShown As List(Of String) = Sample.CloseMessageBoxes(Sub() Click("CMD_OOCAttributesList_SaveOverWrite"))
+        Assert.Empty(vShown)
+        Assert.Equal("Stockwerke", Stored("SELECT OOCOA_Name FROM T_OOCObjects_Attributes WHERE OOCOA_ID = 1"))
+        Dim vAttributes As Collection = CType(pConfig.OOCObjectColl("11"), OOCConfigData.OOCObject).OOCAttributeColl
+        Assert.False(vAttributes.Contains("TORTERIOKey_Geschosse"))
+        Assert.Equal("Stockwerke", vAttributes("TORTERIOKey_Stockwerke")("Name"))
+        Assert.Equal("Stockwerke", Sample.Find(Of DataGridView)(pControl, "DGV_OOCAttributesList").Rows(0).Cells(1).Value)
+    End Sub
+
+    <Fact>
     Public Sub SelectingANodeFollowsOnTheDrawFuncAndObjectTabs()
         SelectNode(0, 22)
         Dim vGrid As DataGridView = Sample.Find(Of DataGridView)(pControl, "DGV_OOCObjects")
@@ -176,6 +207,12 @@ Public Class ListTests
         Assert.Equal("Kein OoCTheme-Name angegeben!", vShown.Single)
         Assert.Null(Stored("SELECT OOCTheme_ID FROM T_OOCThemes WHERE OOCTheme_ID = 4"))
         Assert.False(pControl.ObjectStructureChanged)
+
+        Dim vObject As OOCConfigData.OOCObject = SelectRow(3, "DGV_OOCObjectsList", 2)
+        vObject.Name = " "
+        vShown = Sample.CloseMessageBoxes(Sub() Click("CMD_OOCObjectsList_SaveOverWrite"))
+        Assert.Equal("Kein OoCObject-Name angegeben!", vShown.Single)
+        Assert.Equal("Garage", Stored("SELECT OOCObject_Name FROM T_OOCObjects WHERE OOCObject_ID = 12"))
     End Sub
 
     <Fact>
