@@ -15,11 +15,11 @@ Namespace OOCConfig
 
         ''' <summary>
         ''' Rewrites T_OOCObjects_DrawFunctions and T_OOCObjects_DrawFunctionsProperties from the
-        ''' grid, all in one transaction. Header rows mark the start of an object. Each other row
-        ''' writes one draw function per assigned display-representation column, plus its changed
-        ''' properties. Every row must be bound to an OOCGridLine; the cast sits outside the row
-        ''' Try, so a failing cast leaves the method without a commit. A failing row is logged and
-        ''' skipped while ret stays True.
+        ''' grid, all in one transaction, the deletes included. Header rows mark the start of an
+        ''' object. Each other row writes one draw function per assigned display-representation
+        ''' column, plus its changed properties. Every row must be bound to an OOCGridLine; the
+        ''' cast sits outside the row Try, so a failing cast leaves the method without a commit. A
+        ''' failing row is logged, ends the save and returns False, and nothing is committed.
         ''' </summary>
         Private Function SaveDrawFunctionsFromGrid(ByRef DGV As DataGridView,
                                         ByRef MsgField As Label) As Boolean
@@ -27,19 +27,23 @@ Namespace OOCConfig
             Dim ret As Boolean = False
 
             Dim cmdTemp As ISHDBObject.TORTERIODbCommand = Nothing
+            Dim ODFTrans As ISHDBObject.TORTERIODbTransaction = Nothing
 
             Try
 
                 ' open db connection of not open
                 If pDBConn_Config.State <> ConnectionState.Open Then pDBConn_Config.Open()
 
+                ' transaction start
+                ODFTrans = New ISHDBObject.TORTERIODbTransaction(pDBConn_Config)
+
                 ' delete all rows of DB-Tables (RestartIDs)
-                cmdTemp = New ISHDBObject.TORTERIODbCommand("DELETE * FROM T_OOCObjects_DrawFunctions", pDBConn_Config)
+                cmdTemp = New ISHDBObject.TORTERIODbCommand("DELETE * FROM T_OOCObjects_DrawFunctions", pDBConn_Config, ODFTrans)
                 ' Both tables are emptied before the rewrite, so the whole grid is saved each
-                ' time, not only the changes. The deletes run without ODFTrans and are not part of
-                ' the later commit.
+                ' time, not only the changes. The deletes run on ODFTrans and take effect only
+                ' with the later commit.
                 cmdTemp.ExecuteNonQuery()
-                cmdTemp = New ISHDBObject.TORTERIODbCommand("DELETE * FROM T_OOCObjects_DrawFunctionsProperties", pDBConn_Config)
+                cmdTemp = New ISHDBObject.TORTERIODbCommand("DELETE * FROM T_OOCObjects_DrawFunctionsProperties", pDBConn_Config, ODFTrans)
                 cmdTemp.ExecuteNonQuery()
 
                 ret = True
@@ -48,6 +52,7 @@ Namespace OOCConfig
 
                 TORTERIOMessaging.MessageAdd("Fehler beim Sichern (Backup) der Datenbank, Sicherung abgebrochen", "TORTERIO.OOC.OOCConfig.OOCConfigData.SaveDrawFunctionsFromGrid", ex)
                 ret = False
+                If ODFTrans IsNot Nothing Then ODFTrans.Dispose()
 
             End Try
 
@@ -105,9 +110,6 @@ Namespace OOCConfig
                 Dim ODFPROPA As New OOCObjectDrawFuncPropA(Me, Nothing)
 
                 '------------------------------------------------------------
-
-                ' transaction start
-                Dim ODFTrans As New ISHDBObject.TORTERIODbTransaction(pDBConn_Config)
 
 
                 ' by DGV-Line 
@@ -302,6 +304,8 @@ Namespace OOCConfig
                         Catch ex As Exception
 
                             TORTERIOMessaging.MessageAdd("Fehler beim Sichern der Datenbank (DrawFunc), Sicherung abgebrochen", "TORTERIO.OOC.OOCConfig.OOCConfigData.SaveDrawFunctionsFromGrid", ex)
+                            ret = False
+                            Exit For
 
                         End Try
 
@@ -317,8 +321,8 @@ Namespace OOCConfig
 
                 If ODFTrans IsNot Nothing Then
                     Dim WO As DateTime = CType(Now, DateTime)
-                    'commit and dispose the transaction when finalized
-                    ODFTrans.Commit()
+                    'commit when every row was saved, else Dispose rolls the transaction back
+                    If ret Then ODFTrans.Commit()
                     ODFTrans.Dispose()
                     ODFTrans = Nothing
                     Dim WO1 As DateTime = CType(Now, DateTime)
