@@ -19,7 +19,7 @@ Partial Public Class UC_OOCConfig
     Private Sub DGV_OOCObjects_DragDrop(sender As Object, e As DragEventArgs) Handles DGV_OOCObjects.DragDrop
         Dim clientPoint As Point = DGV_OOCObjects.PointToClient(New Point(e.X, e.Y))
         Dim hti As DataGridView.HitTestInfo = DGV_OOCObjects.HitTest(clientPoint.X, clientPoint.Y)
-        If hti IsNot Nothing AndAlso e.Data.GetDataPresent(DataFormats.StringFormat) Then
+        If hti IsNot Nothing AndAlso hti.RowIndex >= 0 AndAlso e.Data.GetDataPresent(DataFormats.StringFormat) Then
             Dim DGVRow As DataGridViewRow = DGV_OOCObjects.Rows.Item(hti.RowIndex)
             Dim DataStrings() As String = Split(CType(e.Data.GetData(DataFormats.StringFormat), String), ":")
             Select Case True

@@ -648,11 +648,11 @@ Partial Public Class UC_OOCConfig
 
     Private Sub CMD_OOCHierarchyReload_Click(sender As System.Object, e As System.EventArgs) Handles CMD_OOCHierarchyReload.Click
         Try
-            ' Assigning the property its own value runs its setter again. Any exception is only
-            ' recorded with MessageAdd.
+            ' Assigning the property its own value runs its setter again. Any exception is
+            ' recorded with MessageAdd and shown.
             Me.ConfigData = Me.ConfigData
         Catch ex As Exception
-            MessageAdd("Fehler bei Einlesen der DatenbankConfig.)", "CMD_OOCHierarchyReload_Click")
+            MessageAdd("Fehler bei Einlesen der DatenbankConfig.)", "CMD_OOCHierarchyReload_Click", ex, MsgTypes.Err, True)
         End Try
     End Sub
 

@@ -67,6 +67,12 @@ Public Class GridTests
         Assert.Equal("B", Line(3).DrawOrderStr)
         Assert.Equal("FillSingle", pGrid.Rows(4).Cells(1).Value)
         Assert.True(pControl.ChangesNotSaved)
+
+        ' a drop on the column header, where there is no row, changes nothing
+        Dim vRows As Integer = pGrid.RowCount
+        Dim vPoint As Point = pGrid.PointToScreen(New Point(pGrid.GetCellDisplayRectangle(1, 0, False).X + 5, pGrid.ColumnHeadersHeight \ 2))
+        Sample.Raise(pControl, "DGV_OOCObjects_DragDrop", pGrid, New DragEventArgs(New DataObject("DefDrawFuncID:26"), 0, vPoint.X, vPoint.Y, DragDropEffects.All, DragDropEffects.Copy))
+        Assert.Equal(vRows, pGrid.RowCount)
     End Sub
 
     <Fact>
