@@ -820,7 +820,8 @@ Partial Public Class OOCConfigData
                 ' Packs the components as R * 65536 + G * 256 + B. For example, R=255, G=128, B=0
                 ' gives 16711680 + 32768 = 16744448. The Byte components widen to Integer before
                 ' multiplying, and the largest result, 16777215 for white, fits. Alpha is dropped.
-                OOCDrawFuncPropsA.EntTrueColor = value.R * 256 * 256 + value.G * 256 + value.B
+                ' Color.Empty, which the getter gives for -1, stores -1 again.
+                OOCDrawFuncPropsA.EntTrueColor = IIf(value.IsEmpty, -1, value.R * 256 * 256 + value.G * 256 + value.B)
             End Set
         End Property
         <Browsable(True), _

@@ -843,9 +843,9 @@ Namespace OOCConfig
                ' Packs the colour as R * 65536 + G * 256 + B and drops alpha. For example, R=255,
                ' G=128, B=0 gives 16711680 + 32768 + 0 = 16744448. The Integer literals widen the
                ' byte parts, so the largest result, 16777215 for white, fits without overflow. The
-               ' result is never negative, so this setter never stores -1. Choosing Color.Empty
-               ' stores 0 rather than the "no true colour" value.
-               OOCDrawFuncPropsA.EntTrueColor2 = Value.R * 256 * 256 + Value.G * 256 + Value.B
+               ' result is never negative. Choosing Color.Empty stores -1, the "no true colour"
+               ' value.
+               OOCDrawFuncPropsA.EntTrueColor2 = IIf(Value.IsEmpty, -1, Value.R * 256 * 256 + Value.G * 256 + Value.B)
             End Set
          End Property
 

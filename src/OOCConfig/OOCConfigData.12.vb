@@ -515,9 +515,9 @@ Partial Public Class OOCConfigData
             End Get
             Set(value As Drawing.Color)
                 ' Packs the colour as R*65536 + G*256 + B and drops alpha. For example, R=10,
-                ' G=20, B=30 gives 655360 + 5120 + 30 = 660510. Color.Empty has R, G and B of 0,
-                ' so writing back the getter's result for -1 stores 0, not -1.
-                Me.OOCDrawFuncPropsA.EntTrueColor2 = value.R * 256 * 256 + value.G * 256 + value.B
+                ' G=20, B=30 gives 655360 + 5120 + 30 = 660510. Color.Empty, the getter's result
+                ' for -1, stores -1 again.
+                Me.OOCDrawFuncPropsA.EntTrueColor2 = IIf(value.IsEmpty, -1, value.R * 256 * 256 + value.G * 256 + value.B)
             End Set
         End Property
 

@@ -327,8 +327,8 @@ Public Overloads Property EntTrueColor() As Color
                 ' Packs the colour into one integer as R*65536 + G*256 + B, and alpha is dropped.
                 ' Example: (255, 128, 0) gives 16711680 + 32768 + 0 = 16744448. Byte times an
                 ' Integer literal widens to Integer, so the largest result, 16777215, does not
-                ' overflow. Color.Empty packs to 0, so this setter never stores -1.
-                OOCDrawFuncPropsA.EntTrueColor = lnewVal.R * 256 * 256 + lnewVal.G * 256 + lnewVal.B
+                ' overflow. Color.Empty stores -1, so the layer setting is taken again.
+                OOCDrawFuncPropsA.EntTrueColor = IIf(lnewVal.IsEmpty, -1, lnewVal.R * 256 * 256 + lnewVal.G * 256 + lnewVal.B)
             End Set
         End Property
 
@@ -449,8 +449,8 @@ Public Overloads Property EntTrueColor3() As Color
                 EntTrueColor3 = IIf(OOCDrawFuncPropsA.EntTrueColor3 <> -1, Color.FromArgb(255, OOCDrawFuncPropsA.EntTrueColor3R, OOCDrawFuncPropsA.EntTrueColor3G, OOCDrawFuncPropsA.EntTrueColor3B), Nothing)
             End Get
             Set(ByVal lnewVal As Color)
-                ' Same packing as EntTrueColor: R*65536 + G*256 + B, alpha dropped, never -1.
-                OOCDrawFuncPropsA.EntTrueColor3 = lnewVal.R * 256 * 256 + lnewVal.G * 256 + lnewVal.B
+                ' Same packing as EntTrueColor: R*65536 + G*256 + B, alpha dropped, Empty gives -1.
+                OOCDrawFuncPropsA.EntTrueColor3 = IIf(lnewVal.IsEmpty, -1, lnewVal.R * 256 * 256 + lnewVal.G * 256 + lnewVal.B)
             End Set
         End Property
 
@@ -520,8 +520,8 @@ Public Overloads Property EntTrueColor2() As Color
                 EntTrueColor2 = IIf(OOCDrawFuncPropsA.EntTrueColor2 <> -1, Color.FromArgb(255, OOCDrawFuncPropsA.EntTrueColor2R, OOCDrawFuncPropsA.EntTrueColor2G, OOCDrawFuncPropsA.EntTrueColor2B), Nothing)
             End Get
             Set(ByVal lnewVal As Color)
-                ' Same packing as EntTrueColor: R*65536 + G*256 + B, alpha dropped, never -1.
-                OOCDrawFuncPropsA.EntTrueColor2 = lnewVal.R * 256 * 256 + lnewVal.G * 256 + lnewVal.B
+                ' Same packing as EntTrueColor: R*65536 + G*256 + B, alpha dropped, Empty gives -1.
+                OOCDrawFuncPropsA.EntTrueColor2 = IIf(lnewVal.IsEmpty, -1, lnewVal.R * 256 * 256 + lnewVal.G * 256 + lnewVal.B)
             End Set
         End Property
 
@@ -639,8 +639,8 @@ Public Overloads Property EntTrueColor4() As Color
                 EntTrueColor4 = IIf(OOCDrawFuncPropsA.EntTrueColor4 <> -1, Color.FromArgb(255, OOCDrawFuncPropsA.EntTrueColor4R, OOCDrawFuncPropsA.EntTrueColor4G, OOCDrawFuncPropsA.EntTrueColor4B), Nothing)
             End Get
             Set(ByVal lnewVal As Color)
-                ' Same packing as EntTrueColor: R*65536 + G*256 + B, alpha dropped, never -1.
-                OOCDrawFuncPropsA.EntTrueColor4 = lnewVal.R * 256 * 256 + lnewVal.G * 256 + lnewVal.B
+                ' Same packing as EntTrueColor: R*65536 + G*256 + B, alpha dropped, Empty gives -1.
+                OOCDrawFuncPropsA.EntTrueColor4 = IIf(lnewVal.IsEmpty, -1, lnewVal.R * 256 * 256 + lnewVal.G * 256 + lnewVal.B)
             End Set
         End Property
 

@@ -97,9 +97,9 @@ Namespace OOCConfig
 
                     If ReInit = True OrElse pDrawFuncColl Is Nothing Then
                         Dim mLastErrID As Long
-                        ' Baseline for MessagesErrOccured, taken once before the loop, so each new
-                        ' draw function is checked against the messages since this point, not
-                        ' since the previous row.
+                        ' Baseline for MessagesErrOccured, taken again, with Err cleared, at the
+                        ' start of each row, so each draw function is checked only against the
+                        ' messages of its own row.
                         mLastErrID = TORTERIOMessaging.MessagesLastID
                         If pDrawFuncColl IsNot Nothing Then
                             ' Old draw functions are finalized before the collection is replaced,
@@ -120,6 +120,8 @@ Namespace OOCConfig
                             If myDrawFunctionRows IsNot Nothing AndAlso myDrawFunctionRows.Length > 0 Then
                                 Dim DrawObj As OOCConfig.OOCConfigData.OOCObjectDrawFunc
                                 For Each myDrawFunctionRow As System.Data.DataRow In myDrawFunctionRows
+                                    mLastErrID = TORTERIOMessaging.MessagesLastID
+                                    Err.Clear()
                                     'For each DrawingFunction defined, create a OOCDrawFunc-Object
                                     DrawObj = New OOCConfig.OOCConfigData.OOCObjectDrawFunc(MetaConfig, pOOCConfigData, myDrawFunctionRow, Me)
                                     If Not MessagesErrOccured(mLastErrID) Then
@@ -163,10 +165,10 @@ Namespace OOCConfig
             Public ReadOnly Property OOCAttributesGlobalCount(Optional ByVal ReInit As Boolean = False) As Integer
                 Get
                     If ReInit = True OrElse pAttributesGlobalCount < 0 OrElse pAttributeColl Is Nothing Then
-                        ' Read only to trigger the lazy load, because getAttributes recomputes
-                        ' pAttributesGlobalCount as a side effect. This read passes no ReInit, so
-                        ' an existing collection is returned as is.
-                        Dim dummy As Collection = OOCAttributeColl
+                        ' Read only to trigger the load, because getAttributes recomputes
+                        ' pAttributesGlobalCount as a side effect. ReInit is passed on, so True
+                        ' rebuilds an existing collection.
+                        Dim dummy As Collection = OOCAttributeColl(ReInit)
                     End If
                     Return pAttributesGlobalCount
                 End Get
@@ -236,11 +238,9 @@ Namespace OOCConfig
                         Dim myDrawFuncsNode = New TreeNode("<DrawFunctions>")
                         myDrawFuncsNode.ForeColor = Drawing.Color.Blue
                         pNode.Nodes.Add(myDrawFuncsNode)
-                        ' Passing True rebuilds the draw functions on every node creation and
-                        ' finalizes the previous objects, so other references to the old draw
-                        ' functions lose their owner and DispRep links. The Count check above ran
-                        ' against the cached collection, not this rebuilt one.
-                        For Each myDrawFunc As OOCObjectDrawFunc In Me.OOCDrawFuncColl(True)
+                        ' The cached collection is used, so draw functions added with DrawFuncAdd
+                        ' and references held elsewhere stay as they are.
+                        For Each myDrawFunc As OOCObjectDrawFunc In Me.OOCDrawFuncColl
                             myDrawFunc.CreateNode(myDrawFuncsNode.Nodes, IncludeDrawFunctionProperties)
                         Next
                     End If
@@ -252,9 +252,8 @@ Namespace OOCConfig
                         Dim myAttributesNode = New TreeNode("<Attributes>")
                         myAttributesNode.ForeColor = Drawing.Color.Blue
                         pNode.Nodes.Add(myAttributesNode)
-                        ' Same for attributes: the rebuild finalizes the current attribute objects
-                        ' and replaces any collection assigned through OOCAttributeColl.
-                        For Each myAtt As OOCObjectAttribute In Me.OOCAttributeColl(True)
+                        ' Same for attributes: an assigned or edited collection is shown as it is.
+                        For Each myAtt As OOCObjectAttribute In Me.OOCAttributeColl
                             myAtt.CreateNode(myAttributesNode.Nodes)
                         Next
                     End If
@@ -318,8 +317,8 @@ Namespace OOCConfig
                 ' Reset before any row is read, so the count reflects only this build.
                 pAttributesGlobalCount = 0
                 Try
-                    ' One baseline serves both loops: every row, local or global, is checked
-                    ' against the message ID taken here, not against the previous row.
+                    ' The baseline is taken again before each row, local or global, so a failing
+                    ' row does not skip the rows after it.
                     Dim mLastErrID As Long = TORTERIOMessaging.MessagesLastID
                     Dim myAttributeRows() As DataRow
                     Dim myAttObj As OOCObjectAttribute
@@ -328,6 +327,7 @@ Namespace OOCConfig
                         myAttributeRows = Me.Row.GetChildRows("OOCObjectsToAttributes")
                         If myAttributeRows IsNot Nothing AndAlso myAttributeRows.Length > 0 Then
                             For Each myAttributeRow As System.Data.DataRow In myAttributeRows
+                                mLastErrID = TORTERIOMessaging.MessagesLastID
                                 myAttObj = New OOCObjectAttribute(MetaConfig, Me, myAttributeRow)
                                 If Not MessagesErrOccured(mLastErrID) Then
                                     Try
@@ -348,6 +348,7 @@ Namespace OOCConfig
                         ' local attributes collected above.
                         If Me.OOCConfigData.OOCAttGlobalRows IsNot Nothing Then
                             For Each myGlobalRow As System.Data.DataRow In Me.OOCConfigData.OOCAttGlobalRows
+                                mLastErrID = TORTERIOMessaging.MessagesLastID
                                 Dim myGlobalAtt As New OOCObjectAttribute(MetaConfig, Me, myGlobalRow)
                                 If Not MessagesErrOccured(mLastErrID) Then
                                     Try
@@ -378,14 +379,16 @@ Namespace OOCConfig
                 Return myAttColl
             End Function
             Public Function Clone() As OOCObject
-                ' MemberwiseClone shares every reference field with the original, including draw
-                ' functions, subobjects and the tree node. Only the attribute collection is
-                ' replaced below.
+                ' MemberwiseClone shares every reference field with the original, including
+                ' subobjects. The draw functions and the tree node are dropped, so the clone loads
+                ' its own draw functions, and the attribute collection is replaced below.
                 Dim myClone As OOCObject = CType(Me.MemberwiseClone(), OOCObject)
-                ' getAttributes runs on this object, so the new attributes are created with this
-                ' object as owner, not the clone, and this object's global count is recomputed. An
-                ' empty attribute collection stays shared.
-                If Me.OOCAttributeColl IsNot Nothing AndAlso Me.OOCAttributeColl.Count > 0 Then myClone.OOCAttributeColl = getAttributes()
+                myClone.pDrawFuncColl = Nothing
+                myClone.pNode = Nothing
+                ' getAttributes runs on the clone, so the new attributes are created with the clone
+                ' as owner and the clone's global count is recomputed. An empty attribute
+                ' collection stays shared.
+                If Me.OOCAttributeColl IsNot Nothing AndAlso Me.OOCAttributeColl.Count > 0 Then myClone.OOCAttributeColl = myClone.getAttributes()
                 Return myClone
             End Function
             Public Function Clone2() As OOCObject

@@ -57,7 +57,7 @@ Namespace OOCConfig
             ''' </summary>
             <Browsable(False), _
              DisplayName("Symbol-Ausrichtung"), _
-             DefaultValue(0), _
+             DefaultValue(CShort(0)), _
              Description("Winkelkorrektur der Blockeinfügung (0…keine Korrektur, 1…rechts, 2…links, 3…in Fläche nach innen gerichtet, 4…in Fläche nach aussen gerichtet)"), _
              Category("Segment-Anfangspunkt"), _
              TypeConverter(GetType(OOCConfigData.OOCObjectDrawFuncPropA.SymbAtVertexAlignmentTypeConverter))> _
@@ -208,7 +208,7 @@ Namespace OOCConfig
 
             <Browsable(False), _
              DisplayName("Symbol-Ausrichtung"), _
-             DefaultValue(0), _
+             DefaultValue(CShort(0)), _
              Description("Winkelkorrektur der Blockeinfügung (0…keine Korrektur, 1…rechts, 2…links, 3…in Fläche nach innen gerichtet, 4…in Fläche nach aussen gerichtet)"), _
              Category("Segment-Endpunkt"), _
              TypeConverter(GetType(OOCConfigData.OOCObjectDrawFuncPropA.SymbAtVertexAlignmentTypeConverter))> _

@@ -118,7 +118,7 @@ Partial Public Class OOCConfigData
 
         Dim vLastErrMsgId As Long
         ' Snapshot of the last message ID, so MessagesErrOccured only looks at messages added
-        ' while this collection is built.
+        ' for the current row. It is taken again after each row.
         vLastErrMsgId = MessagesLastID(MsgTypes.OocConfig)
 
         ' The collection is cleared in place rather than replaced, so references handed out
@@ -133,22 +133,25 @@ Partial Public Class OOCConfigData
             Dim vNewObj As OOCObject
             vNewObj = New OOCObject(pMeta, Me, vDataRow)
             ' A row is only added when no error was raised, an object came back and no new
-            ' OocConfig error message was logged since vLastErrMsgId. Err is not cleared inside
-            ' this loop.
+            ' OocConfig error message was logged since vLastErrMsgId. Err and the snapshot are
+            ' reset after each row, so a failing row does not reject the rows after it.
             If (Err.Number = 0) AndAlso (vNewObj IsNot Nothing) AndAlso (Not MessagesErrOccured(vLastErrMsgId)) Then
                 ' Collection.Add raises an error on a duplicate key. Under Resume Next that row is
-                ' dropped, and the error only shows in the Err check after the loop.
+                ' dropped and logged.
                 pOOCObjectColl.Add(vNewObj, vNewObj.ID.ToString)
+                If Err.Number <> 0 Then MessageAdd("Error reading OOCObject '" & vDataRow.Item("OOCObject_ID").ToString & "'", "TORTERIO.OOC.OOCConfigData.OOCInitStructure_OOCObjects", Err, MsgTypes.OocConfig, False, Nothing)
             Else
                 '...Fehlerbehandlung
                 MessageAdd("Error reading OOCObject '" & vDataRow.Item("OOCObject_ID").ToString & "'",
                            "TORTERIO.OOC.OOCConfigData.OOCInitStructure_OOCObjects",
                            Err, MsgTypes.OocConfig, False, Nothing)
             End If
+            Err.Clear()
+            vLastErrMsgId = MessagesLastID(MsgTypes.OocConfig)
         Next
 
         ' Temp objects go into the same collection after the database rows. The Err check below
-        ' covers errors from this call and any left over from the loop.
+        ' covers errors from this call.
         Call OOCObject.addTempOOCObjects(pMeta, Me, pOOCObjectColl)
         If Err.Number <> 0 Then
             '...Fehlerbehandlung
@@ -180,12 +183,15 @@ Partial Public Class OOCConfigData
             vNewObj = New OOCTheme(pMeta, Me, vDataRow)
             If (Err.Number = 0) AndAlso (vNewObj IsNot Nothing) AndAlso (Not MessagesErrOccured(vLastErrMsgId)) Then
                 pOOCThemeColl.Add(vNewObj, vNewObj.ID.ToString)
+                If Err.Number <> 0 Then MessageAdd("Error reading OOCTheme '" & vDataRow.Item("OOCTheme_ID").ToString & "'", "TORTERIO.OOC.OOCConfigData.OOCInitStructure_OOCThemes", Err, MsgTypes.OocConfig, False, Nothing)
             Else
                 '...Fehlerbehandlung
                 MessageAdd("Error reading OOCTheme '" & vDataRow.Item("OOCTheme_ID").ToString & "'",
                            "TORTERIO.OOC.OOCConfigData.OOCInitStructure_OOCThemes",
                            Err, MsgTypes.OocConfig, False, Nothing)
             End If
+            Err.Clear()
+            vLastErrMsgId = MessagesLastID(MsgTypes.OocConfig)
         Next
 
         Call OOCTheme.addTempTheme(pMeta, Me, pOOCThemeColl)
@@ -221,12 +227,15 @@ Partial Public Class OOCConfigData
             vNewObj = New OOCDefThemeType(pMeta, Me, vDataRow)
             If (Err.Number = 0) AndAlso (vNewObj IsNot Nothing) AndAlso (Not MessagesErrOccured(vLastErrMsgId)) Then
                 pOOCDefThemeTypeColl.Add(vNewObj, CType(vNewObj.Item("ID"), String))
+                If Err.Number <> 0 Then MessageAdd("Error reading OOCDefThemeType '" & vDataRow.Item("OOCThemeType_ID").ToString & "'", "TORTERIO.OOC.OOCConfigData.OOCInitStructure_OOCDef_ThemeTypes", Err, MsgTypes.OocConfig, False, Nothing)
             Else
                 '...Fehlerbehandlung
                 MessageAdd("Error reading OOCDefThemeType '" & vDataRow.Item("OOCThemeType_ID").ToString & "'",
                            "TORTERIO.OOC.OOCConfigData.OOCInitStructure_OOCDef_ThemeTypes",
                            Err, MsgTypes.OocConfig, False, Nothing)
             End If
+            Err.Clear()
+            vLastErrMsgId = MessagesLastID(MsgTypes.OocConfig)
         Next
 
         If Err.Number <> 0 Then
@@ -259,12 +268,15 @@ Partial Public Class OOCConfigData
             vNewObj = New OOCDefDrawFunc(pMeta, Me, vDataRow)
             If (Err.Number = 0) AndAlso (vNewObj IsNot Nothing) AndAlso (Not MessagesErrOccured(vLastErrMsgId)) Then
                 pOOCDefDrawFuncColl.Add(vNewObj, CType(vNewObj.Item("ID"), String))
+                If Err.Number <> 0 Then MessageAdd("Error reading OOCDef_DrawFunction '" & vDataRow.Item("OOCDef_DrawFunc_ID").ToString & "'", "TORTERIO.OOC.OOCConfigData.OOCInitStructure_OOCDef_DrawFunctions", Err, MsgTypes.OocConfig, False, Nothing)
             Else
                 '...Fehlerbehandlung
                 MessageAdd("Error reading OOCDef_DrawFunction '" & vDataRow.Item("OOCDef_DrawFunc_ID").ToString & "'",
                            "TORTERIO.OOC.OOCConfigData.OOCInitStructure_OOCDef_DrawFunctions",
                            Err, MsgTypes.OocConfig, False, Nothing)
             End If
+            Err.Clear()
+            vLastErrMsgId = MessagesLastID(MsgTypes.OocConfig)
         Next
 
         If Err.Number <> 0 Then
@@ -297,12 +309,15 @@ Partial Public Class OOCConfigData
             vNewObj = New OOCDefDrawProp(pMeta, Me, vDataRow)
             If (Err.Number = 0) AndAlso (vNewObj IsNot Nothing) AndAlso (Not MessagesErrOccured(vLastErrMsgId)) Then
                 pOOCDefDrawPropColl.Add(vNewObj, CType(vNewObj.Item("ID"), String))
+                If Err.Number <> 0 Then MessageAdd("Error reading OOCDef_DrawProperty '" & vDataRow.Item("OOCDef_DrawProp_ID").ToString & "'", "TORTERIO.OOC.OOCConfigData.OOCInitStructure_OOCDef_DrawProperties", Err, MsgTypes.OocConfig, False, Nothing)
             Else
                 '...Fehlerbehandlung
                 MessageAdd("Error reading OOCDef_DrawProperty '" & vDataRow.Item("OOCDef_DrawProp_ID").ToString & "'",
                            "TORTERIO.OOC.OOCConfigData.OOCInitStructure_OOCDef_DrawProperties",
                            Err, MsgTypes.OocConfig, False, Nothing)
             End If
+            Err.Clear()
+            vLastErrMsgId = MessagesLastID(MsgTypes.OocConfig)
         Next
 
         If Err.Number <> 0 Then
@@ -396,12 +411,15 @@ Partial Public Class OOCConfigData
             vNewObj = New OOCDispScale(pMeta, Me, vDataRow)
             If (Err.Number = 0) AndAlso (vNewObj IsNot Nothing) AndAlso (Not MessagesErrOccured(vLastErrMsgId)) Then
                 pOOCDispScaleColl.Add(vNewObj, CType(vNewObj.Item("ID"), String))
+                If Err.Number <> 0 Then MessageAdd("Error reading OOCDispScale '" & vDataRow.Item("OOCDispScale_ID").ToString & "'", "TORTERIO.OOC.OOCConfigData.OOCInitStructure_OOCDispScale", Err, MsgTypes.OocConfig, False, Nothing)
             Else
                 '...Fehlerbehandlung
                 MessageAdd("Error reading OOCDispScale '" & vDataRow.Item("OOCDispScale_ID").ToString & "'",
                            "TORTERIO.OOC.OOCConfigData.OOCInitStructure_OOCDispScale",
                            Err, MsgTypes.OocConfig, False, Nothing)
             End If
+            Err.Clear()
+            vLastErrMsgId = MessagesLastID(MsgTypes.OocConfig)
         Next
 
         If Err.Number <> 0 Then
@@ -433,12 +451,15 @@ Partial Public Class OOCConfigData
             vNewObj = New OOCDispRep(pMeta, Me, vDataRow)
             If (Err.Number = 0) AndAlso (vNewObj IsNot Nothing) AndAlso (Not MessagesErrOccured(vLastErrMsgId)) Then
                 pOOCDispRepColl.Add(vNewObj, vNewObj.ID.ToString)
+                If Err.Number <> 0 Then MessageAdd("Error reading OOCDispRep '" & vDataRow.Item("OOCDispRepr_ID").ToString & "'", "TORTERIO.OOC.OOCConfigData.OOCInitStructure_OOCDispRep", Err, MsgTypes.OocConfig, False, Nothing)
             Else
                 '...Fehlerbehandlung
                 MessageAdd("Error reading OOCDispRep '" & vDataRow.Item("OOCDispRepr_ID").ToString & "'",
                            "TORTERIO.OOC.OOCConfigData.OOCInitStructure_OOCDispRep",
                            Err, MsgTypes.OocConfig, False, Nothing)
             End If
+            Err.Clear()
+            vLastErrMsgId = MessagesLastID(MsgTypes.OocConfig)
         Next
 
         If Err.Number <> 0 Then

@@ -79,7 +79,7 @@ Partial Public Class OOCConfigData
 
         <System.ComponentModel.Browsable(True), _
         System.ComponentModel.DisplayName("Farbe"), _
-        System.ComponentModel.DefaultValue(7), _
+        System.ComponentModel.DefaultValue(CShort(7)), _
         System.ComponentModel.Description("Farbe des Layers (AutoCAD-Farbindex, wenn -1, dann wird Truecolor übernommen)"), _
         System.ComponentModel.Category("allgemein Layer")> _
         Public Property LayerColor() As Int16
@@ -110,10 +110,10 @@ Partial Public Class OOCConfigData
             Set(ByVal Value As System.Drawing.Color)
                 ' This packs the colour into one integer as R*65536 + G*256 + B, and alpha is
                 ' dropped. For example, (R=255, G=128, B=0) gives 16711680 + 32768 + 0 = 16744448,
-                ' and the largest possible result is 16777215, which fits an Int32. The setter
-                ' never writes -1, so an empty colour stores 0. Only this packed value is written
+                ' and the largest possible result is 16777215, which fits an Int32. An empty
+                ' colour stores -1, so the layer has no true colour. Only this packed value is written
                 ' here; the separate R, G and B fields the getter reads are not set by this line.
-                OOCDrawFuncPropsA.LayerTrueColor = Value.R * 256 * 256 + Value.G * 256 + Value.B
+                OOCDrawFuncPropsA.LayerTrueColor = IIf(Value.IsEmpty, -1, Value.R * 256 * 256 + Value.G * 256 + Value.B)
             End Set
         End Property
 
@@ -212,7 +212,7 @@ Partial Public Class OOCConfigData
 
         <System.ComponentModel.Browsable(True), _
         System.ComponentModel.DisplayName("Anzeigenreihenfolge (bei ...herstellen)"), _
-        System.ComponentModel.DefaultValue(0), _
+        System.ComponentModel.DefaultValue(CShort(0)), _
         System.ComponentModel.Description("Anzeigenreihenfolge des Elements bei 'Darstellungsreihenfolge herstellen'"), _
         System.ComponentModel.Category("allgemein Element")> _
         Public Property DrawOrderFinal() As Int16

@@ -34,4 +34,26 @@ Public Class DrawFuncPropTests
         Assert.Equal("2", vProps.getPropValStr("SymbVertexEnd_SymbAlignment"))
     End Sub
 
+    <Fact>
+    Public Sub AnEmptyTrueColourStaysEmpty()
+        ' the grid writes back the empty colour that a true colour of -1 (layer setting) shows as
+        Dim vConfig As OOCConfigData = Sample.Load()
+        Dim vCount As Integer = 0
+        For Each vDef As OOCConfigData.OOCDefDrawFunc In vConfig.OOCDefDrawFuncColl
+            Dim vFunc As New OOCConfigData.OOCObjectDrawFunc(CType(vConfig.OOCObjectColl("11"), OOCConfigData.OOCObject))
+            vFunc.DefDrawFuncVID = CInt(vDef("ID"))
+            Dim vSubType As Object = vFunc.OOCDrawFuncPropsSubType
+            If vSubType Is Nothing Then Continue For
+            For Each vProp As ComponentModel.PropertyDescriptor In ComponentModel.TypeDescriptor.GetProperties(vSubType)
+                If vProp.PropertyType Is GetType(Color) AndAlso Not vProp.IsReadOnly Then
+                    vProp.SetValue(vSubType, Color.Red)
+                    vProp.SetValue(vSubType, Color.Empty)
+                    Assert.Equal(Color.Empty, vProp.GetValue(vSubType))
+                    vCount += 1
+                End If
+            Next
+        Next
+        Assert.True(vCount > 8)
+    End Sub
+
 End Class

@@ -30,6 +30,16 @@ Public Class HostCallTests
         pConfig.OOCObjectsToTree(vPlain.Nodes, False, False, False, False, False)
         Assert.Equal(0, vPlain.Nodes(0).Nodes(0).Nodes.Count)
         Assert.DoesNotContain("Geschosse", vPlain.Nodes(0).Nodes(0).ToolTipText)
+
+        ' a draw function added by the host shows, and the objects the host holds keep their owner
+        Dim vOutline As OOCConfigData.OOCObjectDrawFunc = DrawFunc(11, 1)
+        Dim vFloors As OOCConfigData.OOCObjectAttribute = Obj(11).OOCAttributeColl()("TORTERIOKey_Geschosse")
+        Obj(11).DrawFuncAdd(vOutline.Clone(Obj(11), "PLine"))
+        Dim vAgain As New TreeView
+        pConfig.OOCObjectsToTree(vAgain.Nodes, True, False, False, True, False)
+        Assert.Equal(5, vAgain.Nodes(0).Nodes(1).Nodes(0).Nodes.Count)
+        Assert.Same(Obj(11), vOutline.OOCObject)
+        Assert.Same(Obj(11), vFloors.OOCObject)
     End Sub
 
     <Fact>
@@ -110,10 +120,17 @@ Public Class HostCallTests
     <Fact>
     Public Sub ObjectCopiesAttributesAndTempObjects()
         Dim vHouse As OOCConfigData.OOCObject = Obj(11)
+        pConfig.OOCObjectsToTree(New TreeView().Nodes, True, False, False, False, False)
         Dim vClone As OOCConfigData.OOCObject = vHouse.Clone
         Assert.Equal(11, vClone.ID)
         Assert.NotSame(vHouse.OOCAttributeColl, vClone.OOCAttributeColl)
         Assert.Equal(3, vClone.OOCAttributeColl.Count)
+        Assert.All(vClone.OOCAttributeColl.Cast(Of OOCConfigData.OOCObjectAttribute), Sub(a) Assert.Same(vClone, a.OOCObject))
+        Assert.All(vHouse.OOCAttributeColl.Cast(Of OOCConfigData.OOCObjectAttribute), Sub(a) Assert.Same(vHouse, a.OOCObject))
+        Assert.Equal(4, vClone.OOCDrawFuncColl.Count)
+        Assert.All(vClone.OOCDrawFuncColl.Cast(Of OOCConfigData.OOCObjectDrawFunc), Sub(f) Assert.Same(vClone, f.OOCObject))
+        Assert.NotNull(vHouse.Node)
+        Assert.Null(vClone.Node)
         Assert.Equal("Wohngebaeude", vHouse.Clone2.Name)
 
         vHouse.OOCAttributeColl()("TORTERIOKey_Geschosse")("ValDefault") = "9"

@@ -25,6 +25,26 @@ Public Class LoadTests
     End Sub
 
     <Fact>
+    Public Sub AFailingRowLeavesTheRowsAfterIt()
+        Dim vFiles() As String = Sample.MakeDatabases()
+        ' IDs beyond Integer and a colour index beyond Short make the first theme, the first object
+        ' and the house's first draw function fail; the local Bemerkung makes Garage's global one fail.
+        Sample.Execute(vFiles(0), "UPDATE T_OOCThemes SET OOCDef_ThemeType_ID = 3000000000 WHERE OOCTheme_ID = 1;" &
+                                  "UPDATE T_OOCObjects SET OOCTheme_ID = 3000000000 WHERE OOCObject_ID = 1;" &
+                                  "UPDATE T_OOCObjects_DrawFunctionsProperties SET OOCODFP_Value = '70000' WHERE OOCODFP_ID = 1;" &
+                                  "INSERT INTO T_OOCObjects_Attributes VALUES (101, 'Erfasser', '', 'String', '', '', FALSE, '99', 0)")
+        Dim vConfig As OOCConfigData = Sample.Load(vFiles)
+        Assert.Equal({"2", "3", "1999999999"}, vConfig.OOCThemeColl.Cast(Of OOCConfigData.OOCTheme).Select(Function(t) t.ID.ToString))
+        Assert.Equal(8, vConfig.OOCObjectColl.Count)
+        Assert.False(vConfig.OOCObjectColl.Contains("1"))
+        Dim vHouse As OOCConfigData.OOCObject = vConfig.OOCObjectColl("11")
+        Assert.Equal({2, 3, 4}, vHouse.OOCDrawFuncColl.Cast(Of OOCConfigData.OOCObjectDrawFunc).Select(Function(f) f.ID))
+        Dim vGarage As OOCConfigData.OOCObject = vConfig.OOCObjectColl("12")
+        Assert.True(vGarage.OOCAttributeColl.Contains("TORTERIOKey_Erfasser"))
+        Assert.Equal(1, vGarage.OOCAttributesGlobalCount)
+    End Sub
+
+    <Fact>
     Public Sub SettingConfigDataFillsTreeAndGrids()
         Dim vConfig As OOCConfigData = Sample.Load()
         Dim vControl As UC_OOCConfig = Sample.Show(vConfig)
