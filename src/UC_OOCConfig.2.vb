@@ -36,6 +36,8 @@ Partial Public Class UC_OOCConfig
     If disposing AndAlso components IsNot Nothing Then
       components.Dispose()
     End If
+    ' The pen lives as long as the control, since myFinalize leaves it usable for a new ConfigData.
+    If disposing AndAlso pGrPen IsNot Nothing Then pGrPen.Dispose()
     MyBase.Dispose(disposing)
   End Sub
 

@@ -242,6 +242,8 @@ Partial Public Class UC_OOCConfig
             OpenOrClose = "+"
         End If
         DGV_OOCObjects.SuspendLayout()
+        ' The current row cannot be hidden, so a collapse first moves it to the first line, a header.
+        If OpenOrClose = "+" AndAlso DGV_OOCObjects.RowCount > 0 Then DGV_OOCObjects.CurrentCell = DGV_OOCObjects.Rows(0).Cells(1)
 
         Try
             For RowIndex As Integer = DGV_OOCObjects.RowCount - 1 To 0 Step -1
