@@ -1,14 +1,5 @@
-Imports ISHDBConnSelect.DBConnSelectFunc
-Imports TORTERIOMeta.CMetaDomains
-Imports TORTERIOMeta.CMetaObjectModelNames
-Imports TORTERIOMessaging.CMessageHandler
-Imports TORTERIOStringLib.CUT8StringBuilderEx
-Imports TORTERIOTypeDescriptor
-
 Partial Public Class UC_OOCConfig
   Inherits System.Windows.Forms.UserControl
-
-  'Required by the Windows Form Designer
 
   Private pChangesNotSaved As Boolean = False
   Private pBindingEventsEnabled As Boolean = True

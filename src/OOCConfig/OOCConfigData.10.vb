@@ -1,5 +1,4 @@
 Imports System.Globalization
-Imports TORTERIOTypeDescriptor
 Imports System.ComponentModel
 
 Imports Microsoft.VisualBasic

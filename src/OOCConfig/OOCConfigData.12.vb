@@ -1,5 +1,4 @@
 Imports TORTERIO.OOC.OOCConfig
-Imports TORTERIOTypeDescriptor
 Imports System.ComponentModel
 
 Namespace OOCConfig

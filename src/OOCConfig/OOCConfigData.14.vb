@@ -1,7 +1,6 @@
 Imports System.Drawing
 Imports System.ComponentModel
 Imports System.Windows.Forms.Design
-Imports TORTERIO.DBConn
 Imports System.ComponentModel.Design
 
 Namespace OOCConfig

@@ -6,19 +6,6 @@ Imports System.Xml.Serialization
 Imports System.ComponentModel
 Imports System.ComponentModel.Design
 
-Imports TORTERIO.Persistency.Access
-Imports TORTERIO.Persistency.Enums
-Imports TORTERIO.Types
-Imports TORTERIO.Types.Math
-Imports TORTERIO.Model
-Imports TORTERIO.Model.AddOns
-Imports TORTERIO.Oid
-
-Imports TORTERIO.Message
-Imports TORTERIO.Connection
-Imports TORTERIO.Common
-Imports TORTERIO.Common.Enums
-
 Namespace OOCConfig
 
 Partial Public Class OOCConfigData

@@ -337,7 +337,7 @@ Partial Public Class OOCConfigData
             iAnz = tmpCmd.ExecuteNonQuery
             If iAnz > 0 Then
                 'Daten in Collection aufnehmen
-                OOCObj.OOCAttributeColl(False).Add(newObj.getAsNewAttribute, "TORTERIOKey_" & newObj.Name)
+                OOCObj.OOCAttributeColl(False).Add(newObj.getAsNewAttribute, KeyPrefix & newObj.Name)
                 pOOCObjectAttributeIDs.Add(newObj.ID, newObj.ID.ToString)
             Else
                 'Fehler
@@ -396,7 +396,7 @@ Partial Public Class OOCConfigData
                 Loop
                 Dim tmpObj As OOCObjectAttribute = tmpColl(tmpIndex)
                 tmpColl.Remove(tmpIndex)
-                If tmpIndex > tmpColl.Count Then tmpColl.Add(tmpObj, "TORTERIOKey_" & newObj.Name) Else tmpColl.Add(tmpObj, "TORTERIOKey_" & newObj.Name, tmpIndex)
+                If tmpIndex > tmpColl.Count Then tmpColl.Add(tmpObj, KeyPrefix & newObj.Name) Else tmpColl.Add(tmpObj, KeyPrefix & newObj.Name, tmpIndex)
                 tmpObj("Name") = newObj.Name
                 tmpObj("Description") = newObj.Description
                 tmpObj("ValType") = newObj.ValueType

@@ -331,9 +331,9 @@ Namespace OOCConfig
                                 myAttObj = New OOCObjectAttribute(MetaConfig, Me, myAttributeRow)
                                 If Not MessagesErrOccured(mLastErrID) Then
                                     Try
-                                        ' Keys are "TORTERIOKey_" plus the attribute name, so
+                                        ' Keys are KeyPrefix plus the attribute name, so
                                         ' attributes are unique by name, not by ID.
-                                        myAttColl.Add(myAttObj, "TORTERIOKey_" & myAttObj("Name").ToString)
+                                        myAttColl.Add(myAttObj, KeyPrefix & myAttObj("Name").ToString)
                                     Catch ex As Exception
                                         TORTERIOMessaging.MessageAdd("Adding Attribute '" & myAttObj("Name").ToString & "' to OOCObject '" & ID.ToString() & "' failed", "TORTERIO.OOC.OOCConfigData.OOCObject.getAttributes", ex)
                                     End Try
@@ -357,7 +357,7 @@ Namespace OOCConfig
                                         ' locally therefore fails here and is logged, the local
                                         ' one wins, and the count is not raised. Collection keys
                                         ' ignore case, so "Width" and "WIDTH" collide too.
-                                        myAttColl.Add(myGlobalAtt, "TORTERIOKey_" & myGlobalAtt("Name").ToString)
+                                        myAttColl.Add(myGlobalAtt, KeyPrefix & myGlobalAtt("Name").ToString)
                                         ' Counts only globals actually added. With 3 global rows,
                                         ' one of them named like a local attribute, the count ends
                                         ' at 2.

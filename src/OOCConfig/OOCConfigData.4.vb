@@ -1,7 +1,5 @@
 Imports System.ComponentModel
 Imports System.Windows.Forms
-Imports TORTERIOStringLib.clsStringLib
-Imports ISHDBConnSelect.clsConnSelect_Stati
 Imports TORTERIO.TORTERIOTools.TORTERIOMessaging
 
 Namespace OOCConfig

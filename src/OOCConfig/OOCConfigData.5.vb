@@ -1,4 +1,3 @@
-Imports TORTERIOMeta_x64.My.Resources
 
 Namespace OOCConfig
 Partial Public Class OOCConfigData

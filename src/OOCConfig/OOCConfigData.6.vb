@@ -1,7 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports TORTERIO.Meta.Interfaces
 
 Namespace OOCConfig
 Partial Public Class OOCConfigData

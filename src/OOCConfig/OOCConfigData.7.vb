@@ -1,16 +1,10 @@
 Option Strict On
 Imports System.ComponentModel    'Für Description-Attribut notwendig
-Imports TORTERIOTypeDescriptor.TORTERIOTypeConverter
-#If _X64_ = 1 Then
-Imports TORTERIOMeta_x64
-#Else
-Imports TORTERIOMeta
-#End If
 
 Namespace OOCConfig
 Partial Public Class OOCConfigData
 
-#Region "Vতlig freie Sicht auf alle Properties der Klassen"
+#Region "Völlig freie Sicht auf alle Properties der Klassen"
 #Region "GebDatGrafikEnvironmentAllgemeinDB"
 
 #Region "GebDatGrafikEnvironmentObjDrawPropA"

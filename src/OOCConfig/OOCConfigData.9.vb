@@ -1,7 +1,6 @@
 Imports System.ComponentModel
 Imports System.Globalization
 
-Imports TORTERIO.Classes.OOCDeclarations
 
 Namespace OOCConfig
 

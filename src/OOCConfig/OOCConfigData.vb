@@ -10,7 +10,6 @@ Imports Microsoft.VisualBasic
 Imports TORTERIO.TORTERIOTools
 Imports TORTERIO.TORTERIOTools.TORTERIOMeta
 Imports TORTERIO.TORTERIOTools.TORTERIOMessaging
-Imports TORTERIO.TORTERIOTools.TORTERIOType
 
 
 Namespace OOCConfig

@@ -1,8 +1,6 @@
 Option Explicit On
 
 Imports System.Windows
-Imports TORTERIO.Model
-Imports TORTERIO.Message
 
 
 Namespace OOCConfig

@@ -557,11 +557,11 @@ Namespace OOCConfig
             Private pOOCDefThemeType As OOCConfigData.OOCDefThemeType
 
 
-            ' tee Theme not in grod, Tempästhemes à la SWE nicht im Grid
+            ' Temp themes are not shown in the config grid
             Private pShowInConfigGrid As Boolean = True
             Private pIsTempTheme As Boolean = False
 
-            ' all Themes read from GIS control, but for tthe OOC_TempPoly-Theme wehn uses not
+            ' Themes are GIS controlled unless set otherwise
             Private pIsGisControlled As Boolean = True
             Private Shared pTempThemePoly As OOCConfigData.OOCTheme = Nothing
 
