@@ -4,10 +4,6 @@ Imports TORTERIO.OOC.OOCConfig
 Partial Public Class UC_OOCConfig
     Inherits System.Windows.Forms.UserControl
 
-#Region " - fields "
-
-#End Region
-
 #Region " - Configure - DataControls - OOCObjects - Fill/Reset "
 
     ''' <summary>
@@ -27,8 +23,8 @@ Partial Public Class UC_OOCConfig
 
         Dim tmpOOCGridLineSorted As New SortedList(Of String, OOCConfig.OOCConfigData.OOCGridLine)
 
-        For Each tmOOB As OOCConfig.OOCConfigData.OOCObject In pOOCConfigData.OOCObjectColl
-            Dim tmpGridLine As New OOCConfig.OOCConfigData.OOCGridLine(pOOCConfigData, tmOOB)
+        For Each tmpOOCObject As OOCConfig.OOCConfigData.OOCObject In pOOCConfigData.OOCObjectColl
+            Dim tmpGridLine As New OOCConfig.OOCConfigData.OOCGridLine(pOOCConfigData, tmpOOCObject)
             ' The object's header line is added before its detail lines. DataBindingComplete and
             ' CellClick rely on this order: every detail row belongs to the nearest header above
             ' it, and a block ends at the next header.
@@ -36,14 +32,14 @@ Partial Public Class UC_OOCConfig
 
             'jetzt noch für jeden Display/Report den DrawFunc pro Objekt eintragen - vorher tmpGridLine löschen - aber erst einmal sortieren ...
             '---------------------------------------------------------------------------------------------------------------------------------------------------------
-            If tmOOB.OOCDrawFuncColl(False).Count > 0 Then
+            If tmpOOCObject.OOCDrawFuncColl(False).Count > 0 Then
                 ' Cleared per object, so detail lines of one object are never sorted in among
                 ' those of the next.
                 tmpOOCGridLineSorted.Clear()
 
-                For Each tmOOBDrawFunc As OOCConfig.OOCConfigData.OOCObjectDrawFunc In tmOOB.OOCDrawFuncColl(False) '--> 2016-07-28 Sort=TRUE --> FALSE, sodass in OOCObject die OOCTags in dieser Reihenfolge (nicht sortiert)
-                    If TypeOf tmOOBDrawFunc.OOCDefDrawFunc Is OOCConfig.OOCConfigData.OOCDefDrawFunc Then
-                        Dim tmpGridLine2 As OOCConfig.OOCConfigData.OOCGridLine = tmpGridLine.DrawFuncAdd(tmOOBDrawFunc)
+                For Each tmpDrawFunc As OOCConfig.OOCConfigData.OOCObjectDrawFunc In tmpOOCObject.OOCDrawFuncColl(False) '--> 2016-07-28 Sort=TRUE --> FALSE, sodass in OOCObject die OOCTags in dieser Reihenfolge (nicht sortiert)
+                    If TypeOf tmpDrawFunc.OOCDefDrawFunc Is OOCConfig.OOCConfigData.OOCDefDrawFunc Then
+                        Dim tmpGridLine2 As OOCConfig.OOCConfigData.OOCGridLine = tmpGridLine.DrawFuncAdd(tmpDrawFunc)
                         ' When DrawFuncAdd returns Nothing, no separate grid row is added for this
                         ' draw function.
                         If Not tmpGridLine2 Is Nothing Then
@@ -54,7 +50,6 @@ Partial Public Class UC_OOCConfig
                                 tmpGridLine2.DrawOrderStr = tmpGridLine2.DrawOrderStr & "_"
                             Loop
                             tmpOOCGridLineSorted.Add(tmpGridLine2.DrawOrderStr, tmpGridLine2)
-                            tmpGridLine2 = Nothing
                         End If
                     End If
                 Next
@@ -68,14 +63,11 @@ Partial Public Class UC_OOCConfig
                 tmpOOCGridLineSorted.Clear()
             End If
         Next
-        tmpOOCGridLineSorted = Nothing
         'BindingSource ist udn bleibt gescoped auf Modul-Ebene 
         Me.DGV_OOCObjects.DataSource = pOOCObjectBinding
         Me.DGV_OOCObjects.ResumeLayout()
 
         pBindingEventsEnabled = True
-
-        Me.DGV_OOCObjects.ResumeLayout()
     End Sub
     ''' <summary>
     ''' Detail rows under a header whose GridDetailStatusStr is "+" are hidden. tmpStr starts as
@@ -217,7 +209,7 @@ Partial Public Class UC_OOCConfig
                     DGV_OOCObjects.DoDragDrop("DrawFuncID:" & CType(tmpHTInfo.RowIndex, String) & ":" & CType(tmpHTInfo.ColumnIndex, String), DragDropEffects.Copy Or DragDropEffects.Move)
                 ElseIf tmpHTInfo.ColumnIndex = 1 Then
                     'SET NEW DRAWFunc AS OBJECT
-                    Dim tmpOOCDefDrawFunc As OOCConfigData.OOCDefDrawFunc = CType(tmpOOCGridLine.OOCDefDrawFunc, OOCConfigData.OOCDefDrawFunc)
+                    Dim tmpOOCDefDrawFunc As OOCConfigData.OOCDefDrawFunc = tmpOOCGridLine.OOCDefDrawFunc
                     'PropertyGrid: Objekt übergeben - im Moment umgekehrte Logik - aktuelle Implementierung linkes Feld Kopieren/Swap
                     Call setPGSelectedObject(tmpOOCDefDrawFunc, tmpHTInfo.RowIndex, tmpHTInfo.ColumnIndex)
                     'Drag & Drop starten
@@ -336,7 +328,7 @@ Partial Public Class UC_OOCConfig
     Private Sub CMD_OOCObjectDrawFunc_Copy_MouseDown(sender As Object, e As MouseEventArgs) Handles CMD_OOCObjectDrawFunc_Copy.MouseDown
         ' Without a stored payload, pressing the button does not start a drag.
         If Not CMD_OOCObjectDrawFunc_Copy.Tag Is Nothing AndAlso CMD_OOCObjectDrawFunc_Copy.Tag.ToString.Length > 0 Then
-            Call CMD_OOCObjectDrawFunc_Copy.DoDragDrop(CType(CMD_OOCObjectDrawFunc_Copy.Tag.ToString, String), DragDropEffects.Copy Or DragDropEffects.Move)
+            Call CMD_OOCObjectDrawFunc_Copy.DoDragDrop(CMD_OOCObjectDrawFunc_Copy.Tag.ToString, DragDropEffects.Copy Or DragDropEffects.Move)
         End If
     End Sub
 

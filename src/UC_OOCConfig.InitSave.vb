@@ -44,15 +44,11 @@ Partial Public Class UC_OOCConfig
     End Sub
     Private Sub InitializeValues_StatusBar()
         Dim AssemblyPath As String = System.Reflection.Assembly.GetExecutingAssembly().Location
-        Dim AssemblyVersions(2) As Integer
         Dim AssemblyVersion As Version = System.Reflection.Assembly.GetExecutingAssembly.GetName.Version
-        AssemblyVersions(0) = AssemblyVersion.Major
-        AssemblyVersions(1) = AssemblyVersion.Minor
-        AssemblyVersions(2) = AssemblyVersion.Build
         'Application Title, Description
         Dim AppInfoTxt As String = System.Diagnostics.FileVersionInfo.GetVersionInfo(AssemblyPath).FileDescription
         'Version
-        AppInfoTxt &= "  |  Vers.: " & CStr(AssemblyVersions(0)) & "." & Format(AssemblyVersions(1), "00") & "." & Format(AssemblyVersions(2), "0000")
+        AppInfoTxt &= "  |  Vers.: " & CStr(AssemblyVersion.Major) & "." & Format(AssemblyVersion.Minor, "00") & "." & Format(AssemblyVersion.Build, "0000")
         'Copyright
         AppInfoTxt &= "  |  " & System.Diagnostics.FileVersionInfo.GetVersionInfo(AssemblyPath).LegalCopyright()
 
@@ -194,12 +190,12 @@ Partial Public Class UC_OOCConfig
 
         If CreateHeaders Then
             Try
-                Dim pDGVCol As New DataGridViewTextBoxColumn
-                DGV_OOCObjects.Columns.Add(pDGVCol)
-                pDGVCol.DataPropertyName = "GridDetailStatusStr"
-                pDGVCol.HeaderText = ""
-                pDGVCol.FillWeight = 5
-                pDGVCol.DefaultCellStyle.Alignment = Windows.Forms.DataGridViewContentAlignment.MiddleCenter
+                Dim vDGVCol As New DataGridViewTextBoxColumn
+                DGV_OOCObjects.Columns.Add(vDGVCol)
+                vDGVCol.DataPropertyName = "GridDetailStatusStr"
+                vDGVCol.HeaderText = ""
+                vDGVCol.FillWeight = 5
+                vDGVCol.DefaultCellStyle.Alignment = Windows.Forms.DataGridViewContentAlignment.MiddleCenter
 
             Catch ex As Exception
                 TORTERIOMessaging.MessageAdd("Column-definition 'MinMax' ended in error", "TORTERIO.OOC.OOCConfig.OOCConfigData.OOCObjectsToGrid", Nothing, TORTERIOMessaging.MsgTypes.All, False, Nothing)
@@ -207,35 +203,35 @@ Partial Public Class UC_OOCConfig
             ' Each column has its own Try, so a failed column adds a message and the remaining
             ' columns are still created.
             Try
-                Dim pDGVCol As New DataGridViewTextBoxColumn
-                DGV_OOCObjects.Columns.Add(pDGVCol)
-                pDGVCol.DataPropertyName = "GridObjName"
-                pDGVCol.HeaderText = "OOCObject/-DrawFunc"
-                pDGVCol.FillWeight = 80
+                Dim vDGVCol As New DataGridViewTextBoxColumn
+                DGV_OOCObjects.Columns.Add(vDGVCol)
+                vDGVCol.DataPropertyName = "GridObjName"
+                vDGVCol.HeaderText = "OOCObject/-DrawFunc"
+                vDGVCol.FillWeight = 80
             Catch ex As Exception
                 TORTERIOMessaging.MessageAdd("Column-definition 'OOCObject/-DrawFunc' ended in error", "TORTERIO.OOC.OOCConfig.OOCConfigData.OOCObjectsToGrid", Nothing, TORTERIOMessaging.MsgTypes.All, False, Nothing)
             End Try
-            For Each pDispRep As OOCConfig.OOCConfigData.OOCDispRep In pOOCConfigData.OOCDispRepColl
+            For Each vDispRep As OOCConfig.OOCConfigData.OOCDispRep In pOOCConfigData.OOCDispRepColl
                 Try
-                    Dim pDGVCol As New DataGridViewTextBoxColumn
-                    DGV_OOCObjects.Columns.Add(pDGVCol)
+                    Dim vDGVCol As New DataGridViewTextBoxColumn
+                    DGV_OOCObjects.Columns.Add(vDGVCol)
                     ' Column binding follows the display representation ID. For ID 7 the property
                     ' is "DispRepName_7Txt" and the column Name is "DispRepName_7", without the
                     ' "Txt".
-                    pDGVCol.DataPropertyName = "DispRepName_" & pDispRep.ID.ToString & "Txt"
-                    pDGVCol.HeaderText = pDispRep.Name
-                    pDGVCol.Name = "DispRepName_" & pDispRep.ID.ToString
-                    If pDispRep.Sort.EndsWith("_1") Then
+                    vDGVCol.DataPropertyName = "DispRepName_" & vDispRep.ID.ToString & "Txt"
+                    vDGVCol.HeaderText = vDispRep.Name
+                    vDGVCol.Name = "DispRepName_" & vDispRep.ID.ToString
+                    If vDispRep.Sort.EndsWith("_1") Then
                         ' FillWeight splits by the number of display representations. A Sort
                         ' ending in "_1" gets 1200/Count and any other gets 80/Count. With 4
                         ' entries that is 300 versus 20, so "_1" columns come out fifteen times
                         ' wider. The loop body only runs when the collection has items, so Count
                         ' is at least 1 here.
-                        pDGVCol.FillWeight = CShort(1200 / pOOCConfigData.OOCDispRepColl.Count)
+                        vDGVCol.FillWeight = CShort(1200 / pOOCConfigData.OOCDispRepColl.Count)
                     Else
-                        pDGVCol.FillWeight = CShort(80 / pOOCConfigData.OOCDispRepColl.Count)
+                        vDGVCol.FillWeight = CShort(80 / pOOCConfigData.OOCDispRepColl.Count)
                     End If
-                    pDGVCol.Tag = pDispRep
+                    vDGVCol.Tag = vDispRep
                 Catch ex As Exception
                     TORTERIOMessaging.MessageAdd("Column-definition 'DispRepName_" & (DGV_OOCObjects.Columns.Count + 1).ToString & "' ended in error", "TORTERIO.OOC.OOCConfig.OOCConfigData.OOCObjectsToGrid", Nothing, TORTERIOMessaging.MsgTypes.All, False, Nothing)
                 End Try
@@ -258,10 +254,7 @@ Partial Public Class UC_OOCConfig
         'Remove all Nodes from tree TREE_Hierarchy
         ConfigDataControls_OOCObjectsResetTree()
 
-        With pOOCConfigData
-            .OOCObjectsToTree(TREE_Hierarchy.Nodes, False, False, False, False, True)
-
-        End With
+        pOOCConfigData.OOCObjectsToTree(TREE_Hierarchy.Nodes, False, False, False, False, True)
         ' An empty tree is skipped. Otherwise only the first root node and its subtree are
         ' expanded.
         If TREE_Hierarchy.Nodes IsNot Nothing AndAlso TREE_Hierarchy.Nodes.Count > 0 Then

@@ -811,12 +811,10 @@ Namespace OOCConfig
                 ''' </summary>
                 Public Overloads Overrides Function ConvertFrom(ByVal context As System.ComponentModel.ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object) As Object
                     Dim retvalue As Integer = -1
-                    Dim found As Boolean = False
 
                     For i As Integer = _idValues.GetLowerBound(0) To _idValues.GetUpperBound(0)
                         If pArr(i) = CStr(value) Then
                             retvalue = _idValues(i)
-                            found = True
                             Exit For
                         End If
                     Next

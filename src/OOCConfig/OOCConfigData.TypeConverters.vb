@@ -51,11 +51,9 @@ Partial Public Class OOCConfigData
                 ' unknown typed text ends up as "lt. Basis-Drehung". The result is a boxed Short,
                 ' so the bound property must be Short.
                 Dim retVal As Short = -1
-                Dim found As Boolean = False
                 For i As Integer = _codes.GetLowerBound(0) To _codes.GetUpperBound(0)
                     If pArr(i) = CStr(value) Then
                         retVal = _codes(i)
-                        found = True
                         Exit For
                     End If
                 Next i
@@ -112,11 +110,9 @@ Partial Public Class OOCConfigData
                 ' Unmatched text yields an empty string. ConvertTo then finds no code for it and
                 ' returns the base conversion of the empty string.
                 Dim retVal As String = ""
-                Dim found As Boolean = False
                 For i As Integer = _codes.GetLowerBound(0) To _codes.GetUpperBound(0)
                     If pArr(i) = CStr(value) Then
                         retVal = _codes(i)
-                        found = True
                         Exit For
                     End If
                 Next i
@@ -163,11 +159,9 @@ Partial Public Class OOCConfigData
             Public Overloads Overrides Function ConvertFrom(ByVal context As ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object) As Object
 
                 Dim retVal As String = ""
-                Dim found As Boolean = False
                 For i As Integer = _codes.GetLowerBound(0) To _codes.GetUpperBound(0)
                     If pArr(i) = CStr(value) Then
                         retVal = _codes(i)
-                        found = True
                         Exit For
                     End If
                 Next i
@@ -215,11 +209,9 @@ Partial Public Class OOCConfigData
                 ' -1 is not one of the codes, so an unknown text stores -1, which ConvertTo later
                 ' shows through the base conversion as "-1".
                 Dim retVal As Short = -1
-                Dim found As Boolean = False
                 For i As Integer = _codes.GetLowerBound(0) To _codes.GetUpperBound(0)
                     If pArr(i) = CStr(value) Then
                         retVal = _codes(i)
-                        found = True
                         Exit For
                     End If
                 Next i
@@ -268,11 +260,9 @@ Partial Public Class OOCConfigData
 
                 ' Unmatched text yields -1, the same code as "nach unten".
                 Dim retVal As Integer = -1
-                Dim found As Boolean = False
                 For i As Integer = _codes.GetLowerBound(0) To _codes.GetUpperBound(0)
                     If pArr(i) = CStr(value) Then
                         retVal = _codes(i)
-                        found = True
                         Exit For
                     End If
                 Next i
@@ -321,11 +311,9 @@ Partial Public Class OOCConfigData
                 ' Unmatched text yields 0, the code of the "Vorgabe" entry, not -1 as in most
                 ' converters here.
                 Dim retVal As Short = 0
-                Dim found As Boolean = False
                 For i As Integer = _codes.GetLowerBound(0) To _codes.GetUpperBound(0)
                     If pArr(i) = CStr(value) Then
                         retVal = _codes(i)
-                        found = True
                         Exit For
                     End If
                 Next i
@@ -373,11 +361,9 @@ Partial Public Class OOCConfigData
 
                 ' Unmatched text yields 0, the code of "keine Aktion".
                 Dim retVal As Short = 0
-                Dim found As Boolean = False
                 For i As Integer = _codes.GetLowerBound(0) To _codes.GetUpperBound(0)
                     If pArr(i) = CStr(value) Then
                         retVal = _codes(i)
-                        found = True
                         Exit For
                     End If
                 Next i
@@ -426,11 +412,9 @@ Partial Public Class OOCConfigData
             Public Overloads Overrides Function ConvertFrom(ByVal context As ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object) As Object
 
                 Dim retVal As Short = 0
-                Dim found As Boolean = False
                 For i As Integer = _codes.GetLowerBound(0) To _codes.GetUpperBound(0)
                     If pArr(i) = CStr(value) Then
                         retVal = _codes(i)
-                        found = True
                         Exit For
                     End If
                 Next i
@@ -478,11 +462,9 @@ Partial Public Class OOCConfigData
             Public Overloads Overrides Function ConvertFrom(ByVal context As ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object) As Object
 
                 Dim retVal As Integer = -1
-                Dim found As Boolean = False
                 For i As Integer = _codes.GetLowerBound(0) To _codes.GetUpperBound(0)
                     If pArr(i) = CStr(value) Then
                         retVal = _codes(i)
-                        found = True
                         Exit For
                     End If
                 Next i
@@ -530,11 +512,9 @@ Partial Public Class OOCConfigData
             Public Overloads Overrides Function ConvertFrom(ByVal context As ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object) As Object
 
                 Dim retVal As Integer = -1
-                Dim found As Boolean = False
                 For i As Integer = _codes.GetLowerBound(0) To _codes.GetUpperBound(0)
                     If pArr(i) = CStr(value) Then
                         retVal = _codes(i)
-                        found = True
                         Exit For
                     End If
                 Next i
@@ -583,11 +563,9 @@ Partial Public Class OOCConfigData
             Public Overloads Overrides Function ConvertFrom(ByVal context As ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object) As Object
 
                 Dim retVal As Short = -1
-                Dim found As Boolean = False
                 For i As Integer = _codes.GetLowerBound(0) To _codes.GetUpperBound(0)
                     If pArr(i) = CStr(value) Then
                         retVal = _codes(i)
-                        found = True
                         Exit For
                     End If
                 Next i
@@ -634,11 +612,9 @@ Partial Public Class OOCConfigData
             Public Overloads Overrides Function ConvertFrom(ByVal context As ITypeDescriptorContext, ByVal culture As System.Globalization.CultureInfo, ByVal value As Object) As Object
 
                 Dim retVal As Short = -1
-                Dim found As Boolean = False
                 For i As Integer = _codes.GetLowerBound(0) To _codes.GetUpperBound(0)
                     If pArr(i) = CStr(value) Then
                         retVal = _codes(i)
-                        found = True
                         Exit For
                     End If
                 Next i

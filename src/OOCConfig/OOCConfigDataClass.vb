@@ -910,14 +910,12 @@ Namespace OOCConfig
                 ' -1 is returned for text that matches no theme, or when no themes are loaded. If
                 ' two themes share a display text, the first one wins.
                 Dim ret As Integer = -1
-                Dim done As Boolean = False
 
                 If pThemeColl IsNot Nothing AndAlso pThemeColl.Count > 0 Then
 
                     For i = pID.GetLowerBound(0) To pID.GetUpperBound(0)
                         If pArr(i) = CType(value, String) Then
                             ret = pID(i)
-                            done = True
                             Exit For
                         End If
                     Next
