@@ -4,13 +4,7 @@ Imports TORTERIO.TORTERIOTools
 Partial Public Class UC_OOCConfig
     Inherits System.Windows.Forms.UserControl
 
-#Region "private data"
-
-
-
-#End Region
-
-#Region "DGV_OOCObjects Dralen / Droppen"
+#Region "DGV_OOCObjects Draggen / Droppen"
     ''' <summary>
     ''' The drag payload is a colon-separated string whose first part picks the action:
     ''' "DefDrawFuncID:&lt;key&gt;" adds a grid line, "DrawFuncID:&lt;row&gt;:&lt;col&gt;" copies a
@@ -26,8 +20,8 @@ Partial Public Class UC_OOCConfig
                 Case DataStrings(0).ToUpper.StartsWith("DefDrawFuncID".ToUpper)
                     Try
                         Dim OOCDefDrawFunc As OOCConfig.OOCConfigData.OOCDefDrawFunc = pOOCConfigData.OOCDefDrawFuncColl.Item(DataStrings(1).Trim)
-                        Dim OOCObjget As OOCConfig.OOCConfigData.OOCObject = DirectCast(DGVRow.DataBoundItem, OOCConfig.OOCConfigData.OOCGridLine).OOCObject
-                        Dim OOCGridLine As New OOCConfig.OOCConfigData.OOCGridLine(pOOCConfigData, OOCObjget, OOCDefDrawFunc)
+                        Dim TargetOOCObject As OOCConfig.OOCConfigData.OOCObject = DirectCast(DGVRow.DataBoundItem, OOCConfig.OOCConfigData.OOCGridLine).OOCObject
+                        Dim OOCGridLine As New OOCConfig.OOCConfigData.OOCGridLine(pOOCConfigData, TargetOOCObject, OOCDefDrawFunc)
                         ' The new line takes the target row's draw order, so it sorts with the
                         ' line it was dropped on.
                         OOCGridLine.DrawOrderStr = DirectCast(DGVRow.DataBoundItem, OOCConfig.OOCConfigData.OOCGridLine).DrawOrderStr
@@ -453,7 +447,7 @@ Partial Public Class UC_OOCConfig
 
 #Region "Events"
 
-    Private Sub TAB_Main_TabIndexChanged(sender As Object, e As EventArgs) Handles TAB_Main.SelectedIndexChanged
+    Private Sub TAB_Main_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TAB_Main.SelectedIndexChanged
         PG_OOCDetail.SelectedObject = Nothing
     End Sub
 
@@ -499,7 +493,7 @@ Partial Public Class UC_OOCConfig
         End If
     End Sub
 
-    Private Sub CMD_OOCThemesList_Save_Click(sender As Object, e As EventArgs) Handles CMD_OOCThemesList_SaveAsNew.Click
+    Private Sub CMD_OOCThemesList_SaveAsNew_Click(sender As Object, e As EventArgs) Handles CMD_OOCThemesList_SaveAsNew.Click
         ' Only messages added during this click are shown at the end.
         Dim lastMsgID As Long = TORTERIOMessaging.MessagesLastID(TORTERIOMessaging.MsgTypes.All)
         Dim OOCTheme As OOCConfig.OOCConfigData.OOCTheme

@@ -129,7 +129,7 @@ Partial Public Class UC_OOCConfig
     ''' consulted.
     ''' </summary>
     Private Sub CMD_OOCDispRepsList_NewID_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_OOCDispRepsList_NewID.Click
-        'neue zusätzlichelindeutige ID ermitteln und anbieten
+        'neue zusätzliche eindeutige ID ermitteln und anbieten
 
         If (Me.PG_OOCDetail.SelectedObject IsNot Nothing) Then
             Dim TmpOOCDispRep As OOCConfigData.OOCDispRep
@@ -304,7 +304,7 @@ Partial Public Class UC_OOCConfig
     ''' Same free-ID search as for display representations, run against OOCObjectColl.
     ''' </summary>
     Private Sub CMD_OOCObjectsList_NewID_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_OOCObjectsList_NewID.Click
-        'neue zusätzlichelindeutige ID ermitteln und anbieten
+        'neue zusätzliche eindeutige ID ermitteln und anbieten
 
         If (Me.PG_OOCDetail.SelectedObject IsNot Nothing) Then
             Dim TmpOOCObject As OOCConfigData.OOCObject
@@ -479,7 +479,7 @@ Partial Public Class UC_OOCConfig
     ''' collection.
     ''' </summary>
     Private Sub CMD_OOCAttributesList_NewID_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMD_OOCAttributesList_NewID.Click
-        'neue zusätzlichelindeutige ID ermitteln und anbieten
+        'neue zusätzliche eindeutige ID ermitteln und anbieten
 
         If (Me.PG_OOCDetail.SelectedObject IsNot Nothing) Then
             Dim TmpOOCAttribute As OOCConfigData.OOCObjectAttributeForDisplay

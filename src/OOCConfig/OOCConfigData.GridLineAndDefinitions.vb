@@ -39,7 +39,7 @@ Namespace OOCConfig
             Private pOOCObject As OOCConfigData.OOCObject
             Private pOOCDefDrawFunc As OOCConfigData.OOCDefDrawFunc
             ''' <summary>The detail lines that DrawFuncAdd created below this line.</summary>
-            Private pDefDrawFuncColl As New Collection
+            Private pDetailLineColl As New Collection
             Private pDetailsStatus As Boolean = True
             Private pDrawOrder As String = ""
 
@@ -66,8 +66,8 @@ Namespace OOCConfig
 
                 ' Clear only removes the child lines; their own myFinalize is not called here.
                 ' DrawFuncAdd cannot be used after this, since the collection is set to Nothing.
-                Me.pDefDrawFuncColl.Clear()
-                Me.pDefDrawFuncColl = Nothing
+                Me.pDetailLineColl.Clear()
+                Me.pDetailLineColl = Nothing
 
                 Me.pOOCDefDrawFunc = Nothing
                 Me.pOOCObject = Nothing
@@ -84,24 +84,24 @@ Namespace OOCConfig
             ''' Returns the new line, or Nothing when an existing line took the function.
             ''' </summary>
             Public Function DrawFuncAdd(ByRef OOCDrawFunc As OOCObjectDrawFunc) As OOCGridLine
-                Dim pOOCGridLine As OOCGridLine = Nothing
-                Dim pCreate As Boolean = True
+                Dim vOOCGridLine As OOCGridLine = Nothing
+                Dim vCreate As Boolean = True
 
                 ' Header lines are skipped because they have no DefDrawFunc to read "ID" from.
-                If Me.pDefDrawFuncColl.Count > 0 Then
-                    For Each pExistingLine As OOCGridLine In Me.pDefDrawFuncColl
-                        If pExistingLine.IsHeader = False Then
-                            If CInt(pExistingLine.OOCDefDrawFunc("ID")) = OOCDrawFunc.DefDrawFuncVID Then
+                If Me.pDetailLineColl.Count > 0 Then
+                    For Each vExistingLine As OOCGridLine In Me.pDetailLineColl
+                        If vExistingLine.IsHeader = False Then
+                            If CInt(vExistingLine.OOCDefDrawFunc("ID")) = OOCDrawFunc.DefDrawFuncVID Then
                                 ' Option Compare Binary makes this draw order match
                                 ' case-sensitive.
-                                If pExistingLine.DrawOrderStr = OOCDrawFunc.DrawOrder Then
+                                If vExistingLine.DrawOrderStr = OOCDrawFunc.DrawOrder Then
                                     ' A column that is already filled is never overwritten. A
                                     ' second function for the same representation and draw order
                                     ' therefore goes to a new line.
-                                    If pExistingLine("DispRepName_" & OOCDrawFunc.DispReprVID.ToString & "Obj") Is Nothing Then
-                                        pExistingLine("DispRepName_" & OOCDrawFunc.DispReprVID.ToString & "Obj") = OOCDrawFunc
-                                        pExistingLine("DispRepName_" & OOCDrawFunc.DispReprVID.ToString & "Txt") = OOCDrawFunc.GridTxt
-                                        pCreate = False
+                                    If vExistingLine("DispRepName_" & OOCDrawFunc.DispReprVID.ToString & "Obj") Is Nothing Then
+                                        vExistingLine("DispRepName_" & OOCDrawFunc.DispReprVID.ToString & "Obj") = OOCDrawFunc
+                                        vExistingLine("DispRepName_" & OOCDrawFunc.DispReprVID.ToString & "Txt") = OOCDrawFunc.GridTxt
+                                        vCreate = False
                                         ' Only the first free matching line is filled.
                                         Exit For
                                     End If
@@ -111,18 +111,18 @@ Namespace OOCConfig
                     Next
                 End If
 
-                If pCreate = True Then
+                If vCreate = True Then
                     ' The new line gets the draw function's own object and DefDrawFunc, so it is a
                     ' detail line, not a header.
-                    pOOCGridLine = New OOCConfigData.OOCGridLine(Me.pOOCConfigData, OOCDrawFunc.OOCObject, OOCDrawFunc.OOCDefDrawFunc)
-                    pOOCGridLine("DispRepName_" & OOCDrawFunc.DispReprVID.ToString & "Obj") = OOCDrawFunc
-                    pOOCGridLine("DispRepName_" & OOCDrawFunc.DispReprVID.ToString & "Txt") = OOCDrawFunc.GridTxt
-                    pOOCGridLine.DrawOrderStr = OOCDrawFunc.DrawOrder
+                    vOOCGridLine = New OOCConfigData.OOCGridLine(Me.pOOCConfigData, OOCDrawFunc.OOCObject, OOCDrawFunc.OOCDefDrawFunc)
+                    vOOCGridLine("DispRepName_" & OOCDrawFunc.DispReprVID.ToString & "Obj") = OOCDrawFunc
+                    vOOCGridLine("DispRepName_" & OOCDrawFunc.DispReprVID.ToString & "Txt") = OOCDrawFunc.GridTxt
+                    vOOCGridLine.DrawOrderStr = OOCDrawFunc.DrawOrder
 
-                    Me.pDefDrawFuncColl.Add(pOOCGridLine)
+                    Me.pDetailLineColl.Add(vOOCGridLine)
                 End If
 
-                Return pOOCGridLine
+                Return vOOCGridLine
             End Function
 
             ''' <summary>

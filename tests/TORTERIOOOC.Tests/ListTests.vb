@@ -29,8 +29,8 @@ Public Class ListTests
         Sample.Find(Of TreeView)(pControl, "TREE_Hierarchy").SelectedNode = vObject.Node
     End Sub
 
-    Private Sub Click(ByVal Button As String, Optional ByVal Handler As String = Nothing)
-        Sample.Raise(pControl, If(Handler, Button & "_Click"), Sample.Find(Of Button)(pControl, Button), EventArgs.Empty)
+    Private Sub Click(ByVal Button As String)
+        Sample.Raise(pControl, Button & "_Click", Sample.Find(Of Button)(pControl, Button), EventArgs.Empty)
     End Sub
 
     Private Function Stored(ByVal SQL As String) As Object
@@ -82,7 +82,7 @@ Public Class ListTests
         Assert.Equal(4, vTheme.ID)
         vTheme.Name = "Gewaesser"
         vTheme.OOCLayerName = "GEW"
-        Click("CMD_OOCThemesList_SaveAsNew", "CMD_OOCThemesList_Save_Click")
+        Click("CMD_OOCThemesList_SaveAsNew")
         Assert.Equal("GEW", Stored("SELECT OOCTheme_GISLayerName FROM T_OOCThemes WHERE OOCTheme_ID = 4"))
         Assert.Same(vTheme, pConfig.OOCThemeColl("4"))
         Assert.Equal(5, Sample.Find(Of DataGridView)(pControl, "DGV_OOCThemesList").Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
@@ -203,7 +203,7 @@ Public Class ListTests
         Dim vTheme As OOCConfigData.OOCTheme = SelectRow(1, "DGV_OOCThemesList", 2)
         Click("CMD_OOCThemesList_NewID")
         vTheme.Name = " "
-        Dim vShown As List(Of String) = Sample.CloseMessageBoxes(Sub() Click("CMD_OOCThemesList_SaveAsNew", "CMD_OOCThemesList_Save_Click"))
+        Dim vShown As List(Of String) = Sample.CloseMessageBoxes(Sub() Click("CMD_OOCThemesList_SaveAsNew"))
         Assert.Equal("Kein OoCTheme-Name angegeben!", vShown.Single)
         Assert.Null(Stored("SELECT OOCTheme_ID FROM T_OOCThemes WHERE OOCTheme_ID = 4"))
         Assert.False(pControl.ObjectStructureChanged)
