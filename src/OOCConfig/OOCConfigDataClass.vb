@@ -72,19 +72,17 @@ Namespace OOCConfig
                 Dim TempID3 As Integer = 1
                 Dim OrderCountAscii As String = ""
 
-                Dim ODFPROPA_Init As New OOCObjectDrawFuncPropA(Me, Nothing)
-
 
                 '--------------------------------------------------------
 
-                Dim SQLString As String
+                Dim SQLDrawFuncTemplate As String
                 ' Both templates carry XXVALXX, which is replaced by a literal comma-separated
                 ' value list. The order of the concatenated values must match the column list of
                 ' the template.
-                Dim SQLValues As String
+                Dim SQLDrawFuncPropTemplate As String
 
                 '   ODF
-                SQLString = "INSERT INTO T_OOCObjects_DrawFunctions (OOCODF_ID," +
+                SQLDrawFuncTemplate = "INSERT INTO T_OOCObjects_DrawFunctions (OOCODF_ID," +
                                                         "OOCODF_Descr," +
                                                         "OOCODF_DrawOrder," +
                                                         "OOCODF_IsAnnotation," +
@@ -95,7 +93,7 @@ Namespace OOCConfig
                                                         ") VALUES (XXVALXX)"
 
                 '    ODF_Prop
-                SQLValues = "INSERT INTO T_OOCObjects_DrawFunctionsProperties (OOCODFP_ID," +
+                SQLDrawFuncPropTemplate = "INSERT INTO T_OOCObjects_DrawFunctionsProperties (OOCODFP_ID," +
                                                         "OOCODF_ID," +
                                                         "OOCODFP_Value," +
                                                         "OOCODFP_Descr," +
@@ -173,7 +171,7 @@ Namespace OOCConfig
                                     TempID2 += 1
 
                                     ' build sql fromt templates
-                                    Dim WorkSQL As String = SQLString.Replace("XXVALXX", TempID2.ToString + "," +
+                                    Dim WorkSQL As String = SQLDrawFuncTemplate.Replace("XXVALXX", TempID2.ToString + "," +
                                                                                          "'" + Replace(ODF.Description, "'", "''") + "'," +
                                                                                          "'" + OrderCountAscii + "'," +
                                                                                          CStr(ODF.IsAnnotation) + "," +
@@ -266,7 +264,7 @@ Namespace OOCConfig
                                                         ' plus the final draw order. TempID2 here is the ID
                                                         ' of the draw function inserted just above, and it
                                                         ' links this row to it.
-                                                        Dim WorkSQL_PRA As String = SQLValues.Replace("XXVALXX", TempID3.ToString + "," +
+                                                        Dim WorkSQL_PRA As String = SQLDrawFuncPropTemplate.Replace("XXVALXX", TempID3.ToString + "," +
                                                                                                              TempID2.ToString + "," +
                                                                                                              "'" + ValB + "'," +
                                                                                                              "'" + Replace(ODF.Description, "'", "''") + "'," +
@@ -320,12 +318,10 @@ Namespace OOCConfig
 
 
                 If ODFTrans IsNot Nothing Then
-                    Dim WO As DateTime = CType(Now, DateTime)
                     'commit when every row was saved, else Dispose rolls the transaction back
                     If ret Then ODFTrans.Commit()
                     ODFTrans.Dispose()
                     ODFTrans = Nothing
-                    Dim WO1 As DateTime = CType(Now, DateTime)
                 End If
 
 
@@ -419,7 +415,7 @@ Namespace OOCConfig
             End Sub
 
 
-#Region "Public Pro"
+#Region "Public Properties"
 
             <DisplayName("ID"),
             Description("eindeutige ID des Elements"),
@@ -603,7 +599,7 @@ Namespace OOCConfig
                 On Error GoTo 0
             End Sub
 
-#Region "Public Pro"
+#Region "Public Properties"
 
 
             <DisplayName("Gruppe"),
@@ -834,12 +830,9 @@ Namespace OOCConfig
 
             Public Function Clone() As OOCTheme
 
-                Dim ret As OOCTheme
                 ' MemberwiseClone is shallow, so the node, row, configuration and theme type
                 ' references are shared with the original.
-                ret = DirectCast(Me.MemberwiseClone(), OOCTheme)
-
-                Return ret
+                Return DirectCast(Me.MemberwiseClone(), OOCTheme)
 
             End Function
 
@@ -969,27 +962,16 @@ Namespace OOCConfig
             Private pPreviewImage As Image
             Private pPreviewIcon As Image
 
-            ' links to things (comma seperated field)
-            ' to save PD_ID (ishdocinfo.info_value-Feld we need the PD_ID for the row out of the different listing sytems 1:n, use setting in listfiles )
-
             Private pHoldsSubObjectsSameTheme As Boolean = False
             Private pHoldsSubObjectsOtherThemes As Boolean = False
             Private pThemeVID As Integer = -1
 
             Private pIsActive As Boolean = True
 
-            ' Parento for new Object and leer designation
+            ' The last (virtual) ID handed out by getNewID for a new object
             Private Shared pNewID As Integer = -1000
 
-
-            ' property from DB OOCThemes.DefaultObjectVID
-            Private pOOCThemeTC As TypeConverter
-
-            ' Subobject for leer desiognation
-
             Private pSort As String = ""
-
-            ' temp Obj Poly
 
 
 #Region "Konstruktoren"
@@ -1049,7 +1031,7 @@ Namespace OOCConfig
 #End Region
 
 
-#Region "Public Pro"
+#Region "Public Properties"
 
 
             <DisplayName("ParentID"),
