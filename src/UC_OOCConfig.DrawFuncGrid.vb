@@ -344,8 +344,6 @@ Partial Public Class UC_OOCConfig
         Me.Cursor = Cursors.WaitCursor 'Cursor auf Sanduhr stellen
         Me.SuspendLayout()
 
-        Dim tmpLastMsgID As Long = TORTERIO.TORTERIOTools.TORTERIOMessaging.MessagesLastID(TORTERIO.TORTERIOTools.TORTERIOMessaging.MsgTypes.All)
-
         ' The property grid is cleared even when the node has no object or the tab has no matching
         ' grid.
         Call setPGSelectedObject() 'Clear Property-Grid, jederzeit möglich

@@ -161,7 +161,6 @@ Partial Public Class OOCConfigData
                 ' This default instance has no owning draw function. It serves only as the
                 ' comparison baseline.
                 Dim ooDrawFuncPropsDEF As New OOCObjectDrawFuncPropA(Me.pOOCConfigData, Nothing)
-                Dim ooDrawFuncPropsThis As OOCObjectDrawFuncPropA = Me.OOCDrawFuncPropsA
                 For Each DrawProp As OOCDefDrawProp In Me.pOOCConfigData.OOCDefDrawPropColl
                     ' Properties with an empty short name never appear in the summary.
                     If DrawProp("NameShort").ToString.Length > 0 Then

@@ -559,7 +559,6 @@ Partial Public Class OOCConfigData
             ' Text that matches no entry returns -1.0, the VonLayer code, and does not fail. For
             ' example, "0,25" and "0.2" both come back as -1.0. Matching compares the whole text.
             Dim tDblValToReturn As Double = -1.0
-            Dim vIsValid As Boolean = False
             Dim i As Integer
             ' pLineWeightsToUse and pLineWeightsToShow are parallel arrays: entry i of one is the
             ' display text for entry i of the other. Both must keep the same length and order. The
@@ -569,12 +568,10 @@ Partial Public Class OOCConfigData
                 If pLineWeightsToShow(i) = CStr(value) Then
                     ' For example, "VonBlock" gives -2.0 and "0.25" gives 0.25.
                     tDblValToReturn = pLineWeightsToUse(i)
-                    vIsValid = True
-                    GoTo iConvertFrom_Exit
+                    Exit For
                 End If
             Next i
 
-iConvertFrom_Exit:
             ' The result is a Double, not a String, although the class derives from
             ' StringConverter.
             Return tDblValToReturn
@@ -587,7 +584,6 @@ iConvertFrom_Exit:
             ' ConvertFrom, so an unknown weight comes back as the by-layer code once the text is
             ' read again.
             Dim tStrValToReturn As String = "VonLayer"
-            Dim vIsValid As Boolean = False
             Dim i As Integer
             For i = pLineWeightsToUse.GetLowerBound(0) To pLineWeightsToUse.GetUpperBound(0)
                 ' The comparison is exact Double equality after Val, so a value such as 0.21 is
@@ -595,12 +591,10 @@ iConvertFrom_Exit:
                 ' consulted; the result is always a String.
                 If pLineWeightsToUse(i) = Val(value) Then
                     tStrValToReturn = pLineWeightsToShow(i)
-                    vIsValid = True
-                    GoTo iConvertTo_Exit
+                    Exit For
                 End If
             Next i
 
-iConvertTo_Exit:
             Return tStrValToReturn
 
         End Function

@@ -362,9 +362,6 @@ Partial Public Class OOCConfigData
 
         On Error Resume Next
 
-        Dim vLastErrMsgId As Long
-        vLastErrMsgId = MessagesLastID(MsgTypes.OocConfig)
-
         If pOOCObjectAttributeIDs IsNot Nothing Then
             pOOCObjectAttributeIDs.Clear()
         Else

@@ -60,16 +60,12 @@ Namespace OOCConfig
             ' nothing is written.
             If ret Then
 
-                'by OOCObject
-
-                Dim OOCObj As OOCObject = Nothing
-
                 '--- IDs 
-                Dim TempID1 As Integer = 0
-                ' TempID2 and TempID3 restart at 1 after the delete and are increased before each
-                ' insert, so the first IDs written are 2.
-                Dim TempID2 As Integer = 1
-                Dim TempID3 As Integer = 1
+                Dim LineCount As Integer = 0
+                ' DrawFuncID and DrawFuncPropID restart at 1 after the delete and are increased
+                ' before each insert, so the first IDs written are 2.
+                Dim DrawFuncID As Integer = 1
+                Dim DrawFuncPropID As Integer = 1
                 Dim OrderCountAscii As String = ""
 
 
@@ -115,15 +111,14 @@ Namespace OOCConfig
 
                     Dim LineText As String = tempRow.Cells(1).Value.ToString
 
-                    ' TempID1 counts all rows, headers included, and only drives the status text
+                    ' LineCount counts all rows, headers included, and only drives the status text
                     ' every 10th row. DoEvents repaints the label, but it also processes pending
                     ' user input while the save runs.
-                    TempID1 += 1
-                    ' LineCount 
-                    If TempID1 Mod 10 = 0 Then
+                    LineCount += 1
+                    If LineCount Mod 10 = 0 Then
 
                         ' Statuszeilenupdate
-                        MsgField.Text = "Save Line " & CStr(TempID1)
+                        MsgField.Text = "Save Line " & CStr(LineCount)
 
                         ' Rückmeldung für Benutzer
                         Application.DoEvents()
@@ -140,7 +135,6 @@ Namespace OOCConfig
 
                     If CDGrid.IsHeader Then
 
-                        OOCObj = CDGrid.OOCObject
                         ' Reset to "A" because the counter is advanced before use, so the first
                         ' function row under each header gets "B". A function row before any
                         ' header meets the empty string and fails in CountAscii; the row Try logs
@@ -168,10 +162,10 @@ Namespace OOCConfig
                                 '  Wenn die Zelle eine ODF-Zuordnung enthält
                                 If ODF IsNot Nothing Then
                                     'ODF where created
-                                    TempID2 += 1
+                                    DrawFuncID += 1
 
                                     ' build sql fromt templates
-                                    Dim WorkSQL As String = SQLDrawFuncTemplate.Replace("XXVALXX", TempID2.ToString + "," +
+                                    Dim WorkSQL As String = SQLDrawFuncTemplate.Replace("XXVALXX", DrawFuncID.ToString + "," +
                                                                                          "'" + Replace(ODF.Description, "'", "''") + "'," +
                                                                                          "'" + OrderCountAscii + "'," +
                                                                                          CStr(ODF.IsAnnotation) + "," +
@@ -188,9 +182,6 @@ Namespace OOCConfig
                                     ' disposed right after execution.
                                     cmdTemp.Dispose()
                                     cmdTemp = Nothing
-
-                                    ' ODF_PROPA create and save
-                                    Dim WorkPRA As OOCObjectDrawFuncPropA = ODF.OOCDrawFuncPropsA
 
                                     'Property eines Objektes auslesen und als String zurückliefern
 
@@ -254,18 +245,18 @@ Namespace OOCConfig
 
                                                     If ValA <> ValB OrElse (PIObj.Name = "DrawOrderFinal") Then
                                                         'ODF_PRA where created
-                                                        TempID3 += 1
+                                                        DrawFuncPropID += 1
 
                                                         ' A property row is written only when the subtype
                                                         ' value differs from ValA, which comes from the
                                                         ' fresh default instance ODFPROPA, or for
                                                         ' DrawOrderFinal, which is always written. So the
                                                         ' table holds only deviations from the defaults,
-                                                        ' plus the final draw order. TempID2 here is the ID
+                                                        ' plus the final draw order. DrawFuncID here is the ID
                                                         ' of the draw function inserted just above, and it
                                                         ' links this row to it.
-                                                        Dim WorkSQL_PRA As String = SQLDrawFuncPropTemplate.Replace("XXVALXX", TempID3.ToString + "," +
-                                                                                                             TempID2.ToString + "," +
+                                                        Dim WorkSQL_PRA As String = SQLDrawFuncPropTemplate.Replace("XXVALXX", DrawFuncPropID.ToString + "," +
+                                                                                                             DrawFuncID.ToString + "," +
                                                                                                              "'" + ValB + "'," +
                                                                                                              "'" + Replace(ODF.Description, "'", "''") + "'," +
                                                                                                              CStr(CInt(ComPrp.Item("ID"))) + "," +
