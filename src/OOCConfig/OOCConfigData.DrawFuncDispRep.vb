@@ -689,15 +689,6 @@ Partial Public Class OOCConfigData
 
         Private pOOCObjectDrawFunc As OOCObjectDrawFunc
 
-        'Hatching Scale multiplyer Att
-
-        'Linetype Scale multiplyer Att
-
-        'Text with Boarder Scale multiplyer Att
-
-        'Hatching Alpha additive Att
-
-
     End Class
 #End Region
 

@@ -11,12 +11,6 @@ Partial Public Class OOCConfigData
     Partial Public Class OOCObjectDrawFuncPropA
 #Region "Deklarationen"
 
-        '5 UNBOUND FOLLOW LINE
-
-        '13 Veränderung COnfigWindow + Lokale Anpassung
-
-        'Bei Block erzeugung 2. Punkt Entfernung statt Blocklänge
-
         ''' <summary>
         ''' New assigns True here again.
         ''' </summary>

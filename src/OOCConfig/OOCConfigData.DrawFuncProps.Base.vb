@@ -47,7 +47,7 @@ Partial Public Class OOCConfigData
         System.ComponentModel.DefaultValue(-1.0), _
         System.ComponentModel.Description("LinienStärke des Elements (mm, elementbezogen, nicht layerbezogen, wenn -1 dann wird Layereinstellung übernommen)"), _
         System.ComponentModel.Category("allgemein Element"), _
-        System.ComponentModel.TypeConverter(GetType(TypeConv_LineWeightList2))> _
+        System.ComponentModel.TypeConverter(GetType(TypeConv_LineWeightListWithSpecialCodes))> _
         Public Property EntLineWeight() As Double
             Get
                 ' -1 is the sentinel for taking the layer value. Any other number is read as a

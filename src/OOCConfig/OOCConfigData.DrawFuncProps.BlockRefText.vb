@@ -16,7 +16,7 @@ Partial Public Class OOCConfigData
             "wenn -1 dann wird Layereinstellung übernommen)"),
         DefaultValue(-1.0),
         Category("Symbol-Verweislinie"),
-        TypeConverter(GetType(OOCConfigData.TypeConv_LineWeightList2)),
+        TypeConverter(GetType(OOCConfigData.TypeConv_LineWeightListWithSpecialCodes)),
         Browsable(True)>
         Public Shadows Property AnnoLineWeight() As Double
             Get
@@ -545,7 +545,7 @@ Partial Public Class OOCConfigData
         Description("LinienStärke der Annotationelemente (mm, elementbezogen, nicht layerbezogen, wenn -1 dann wird Layereinstellung übernommen)"),
         DefaultValue(-1.0),
         Category("Annotation-Verweislinie"),
-        TypeConverter(GetType(OOCConfigData.TypeConv_LineWeightList2)),
+        TypeConverter(GetType(OOCConfigData.TypeConv_LineWeightListWithSpecialCodes)),
         Browsable(True)>
         Public Overloads Property AnnoLineWeight() As Double
             Get

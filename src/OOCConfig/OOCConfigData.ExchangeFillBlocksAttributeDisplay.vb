@@ -388,7 +388,7 @@ Partial Public Class OOCConfigData
 
     ''' <summary>
     ''' Drop-down of fixed line weights for a Double property. Values are shown with DoubleConverter
-    ''' formatting and there are no special codes, unlike TypeConv_LineWeightList2.
+    ''' formatting and there are no special codes, unlike TypeConv_LineWeightListWithSpecialCodes.
     ''' </summary>
     Private Class TypeConv_LineWeightList
         Inherits DoubleConverter
@@ -466,7 +466,7 @@ Partial Public Class OOCConfigData
     ''' <summary>
     ''' Converter between line weight codes and grid texts, including the three named special codes.
     ''' </summary>
-    Private Class TypeConv_LineWeightList2
+    Private Class TypeConv_LineWeightListWithSpecialCodes
         Inherits StringConverter
 
         ''' <summary>
@@ -531,7 +531,6 @@ Partial Public Class OOCConfigData
         Private pLineWeightSpecial_ByLayer As Integer = -1
         Private pLineWeightSpecial_ByBlock As Integer = -2
         Private pLineWeightSpecial_Default As Integer = -3
-        Private pColl As Collection
 
         Public Sub New()
             MyBase.New()
